@@ -289,8 +289,8 @@ Partial Public Class frmImEx
             If System.IO.File.Exists(AppDomain.CurrentDomain.BaseDirectory & "Updates\EPPlus.dll") And Not System.IO.File.Exists(AppDomain.CurrentDomain.BaseDirectory & "EPPlus.dll") Then _
              My.Computer.FileSystem.MoveFile(AppDomain.CurrentDomain.BaseDirectory & "Updates\EPPlus.dll", AppDomain.CurrentDomain.BaseDirectory & "EPPlus.dll")
 
-            m_strFolderExport = AppDomain.CurrentDomain.BaseDirectory & "Export\"
-            m_strFolderImport = AppDomain.CurrentDomain.BaseDirectory & "Import\"
+            m_strFolderExport = AppDomain.CurrentDomain.BaseDirectory & "Export" & Path.DirectorySeparatorChar
+            m_strFolderImport = AppDomain.CurrentDomain.BaseDirectory & "Import" & Path.DirectorySeparatorChar
 
 
             ' Dates are read and shown with en-US rules, whatever the machine culture.
