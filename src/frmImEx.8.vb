@@ -299,7 +299,7 @@ Partial Public Class frmImEx
             ' counts as a failure and falls through to the second endpoint.
             If text = "{""Result"":1}" Then
                 HttpAddr = My.Settings.HttpAddr
-                HttpAddrDownload = HttpAddrDownload
+                HttpAddrDownload = My.Settings.HttpAddrDownload
                 URLDelete = My.Settings.URLDelete
                 ' Returns here, so the second endpoint is tried only when the first fails.
                 Exit Sub

@@ -850,6 +850,7 @@ Module modImEx
                 Next
                 Dim m As New ServiceImEx.ImExStatus
                 m.status = status
+                dt = imex_GetLastUpdate2("T_PriceChange")
                 resGet = up.getPriceChange(token, branchId, dt)
             Loop
         Catch ex As Exception
