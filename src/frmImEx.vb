@@ -230,7 +230,7 @@ Partial Public Class frmImEx
                     Array.Sort(arr)
                     For Each st As String In arr
 
-                        str = st.Replace(updir & "\", "")
+                        str = Path.GetFileName(st)
                         ' Scripts run only when their file name sorts after the last recorded
                         ' name, so a new script must be named to sort later, e.g. "002_add.sql"
                         ' runs when "001_init.sql" is recorded.
@@ -239,7 +239,7 @@ Partial Public Class frmImEx
                             ' the server on its own.
                             strS = Regex.Split(My.Computer.FileSystem.ReadAllText(st), "^\s*GO\s*$", RegexOptions.Multiline)
                             For Each s In strS
-                                da_ExecSQLNoTrans(s)
+                                If Not da_ExecSQLNoTrans(s) Then Return False
                             Next
                             ' The recorded name moves past a file only once all of its batches
                             ' have run.
@@ -329,6 +329,8 @@ Partial Public Class frmImEx
                 ' The tool does not run against a head office database.
                 If ds.Tables(0).Rows(0)("Value") = 1 Then End
             End If
+
+            Check_UpdateSQL()
 
             Try
                 If File.Exists(AppDomain.CurrentDomain.BaseDirectory & "Register.dat") Then
