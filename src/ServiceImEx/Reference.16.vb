@@ -105,6 +105,8 @@ Namespace ServiceImEx
         
         Private pONoField As String
         
+        Private branchIDField As String
+        
         Private exportedFileNoField As String
         
         Private uploadDateTimeField As System.Nullable(Of Date)
@@ -123,10 +125,21 @@ Namespace ServiceImEx
             End Set
         End Property
         
+        <System.Xml.Serialization.XmlElementAttribute(Order:=1)>  _
+        Public Property BranchID() As String
+            Get
+                Return Me.branchIDField
+            End Get
+            Set
+                Me.branchIDField = value
+                Me.RaisePropertyChanged("BranchID")
+            End Set
+        End Property
+        
         ''' <summary>
         ''' Not part of what imex_Import inserts; imex_SQLFields skips it.
         ''' </summary>
-        <System.Xml.Serialization.XmlElementAttribute(Order:=1)>  _
+        <System.Xml.Serialization.XmlElementAttribute(Order:=2)>  _
         Public Property ExportedFileNo() As String
             Get
                 Return Me.exportedFileNoField
@@ -137,7 +150,7 @@ Namespace ServiceImEx
             End Set
         End Property
         
-        <System.Xml.Serialization.XmlElementAttribute(IsNullable:=true, Order:=2)>  _
+        <System.Xml.Serialization.XmlElementAttribute(IsNullable:=true, Order:=3)>  _
         Public Property UploadDateTime() As System.Nullable(Of Date)
             Get
                 Return Me.uploadDateTimeField
