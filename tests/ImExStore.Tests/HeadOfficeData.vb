@@ -27,6 +27,8 @@ Friend Module HeadOfficeData
                 info.SetValue(obj, [when])
             ElseIf t Is GetType(Boolean) Then
                 info.SetValue(obj, True)
+            ElseIf t Is GetType(Short) Then
+                info.SetValue(obj, CShort(1))
             ElseIf t.IsPrimitive OrElse t Is GetType(Decimal) Then
                 info.SetValue(obj, Convert.ChangeType(number, t))
             ElseIf TypeOf obj Is EntityObject Then

@@ -34,7 +34,7 @@ Friend Module Store
 
     Public Function Scalar(ByVal sql As String) As Object
         Dim rows As DataRowCollection = da_GetDS(sql).Tables(0).Rows
-        Return If(rows.Count = 0, Nothing, rows(0)(0))
+        Return If(rows.Count = 0 OrElse IsDBNull(rows(0)(0)), Nothing, rows(0)(0))
     End Function
 
 End Module
