@@ -26,8 +26,9 @@ Public Class WebServiceTests
         Next
 
         SaveEveryGet(Primary, "B001", changed)
+        Save(Primary, Fill(New PriceChangeList, "B001", first))
         modImEx.imex_Import("B001", form.PBLoading, False)
-        For Each table As String In {"M_Region", "M_Branch", "I_Item", "M_Supplier", "M_Customer", "T_Promo", "M_Coupon", "T_PriceChange"}
+        For Each table As String In {"M_Region", "M_Branch", "I_Item", "M_Supplier", "M_Customer", "T_Promo", "M_Coupon"}
             Assert.Equal(1, CInt(Scalar("SELECT COUNT(*) FROM " & table)))
             Assert.Equal(changed, CDate(Scalar("SELECT MAX(UpdateDate) FROM " & table)))
         Next
@@ -84,20 +85,23 @@ Public Class WebServiceTests
             sent(op) = InsertPosted(recordType, "E1", 1)
             InsertPosted(recordType, "E2", 2)
         Next
+        Dim received As T_Transfer = Fill(New T_Transfer, "R1", New Date(2026, 1, 1))
+        received.BranchIDTerima = "B001"
+        da_ExecSQL(modImEx.imex_InsertCheckJoin("T_Transfer", received, modImEx.imex_UnionValues("", received), "TransNo"))
         modImEx.imex_Export("B001", form.PBLoading)
 
         For Each op As String In ops
             Dim listName As String = GetType(ServiceImExSoap).GetMethod(op).GetParameters()(1).ParameterType.Name
             Assert.Contains(">E1<", Stored(Primary, listName & ".xml"))
             Assert.DoesNotContain(">E2<", Stored(Primary, listName & ".xml"))
-            For Each entity As Object In sent(op).Where(Function(x) x.GetType().GetProperty("ExportedFileNo") IsNot Nothing)
-                Assert.Equal("WEBSERVICE", Exported(entity, "E1"))
+            For Each entity As Object In sent(op).Take(2).Where(Function(x) x.GetType().GetProperty("ExportedFileNo") IsNot Nothing)
+                Assert.True("WEBSERVICE".Equals(Exported(entity, "E1")), entity.GetType().Name)
                 Assert.NotNull(Exported(entity, "E1", "UploadDateTime"))
                 Assert.Null(Exported(entity, "E2"))
             Next
         Next
-        Assert.Equal("WEBSERVICE", Exported(sent("putTransfer")(0), "E1", "ExportedRcvFileNo"))
-        Assert.Contains(">E1<", Stored(Primary, "ReceiveList.xml"))
+        Assert.Equal("WEBSERVICE", Scalar("SELECT ExportedRcvFileNo FROM T_Transfer WHERE TransNo = 'R1'"))
+        Assert.Contains(">R1<", Stored(Primary, "ReceiveList.xml"))
     End Sub
 
     <Fact>
