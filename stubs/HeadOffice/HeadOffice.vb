@@ -106,6 +106,7 @@ Public Module HeadOffice
             answer = Encoding.UTF8.GetBytes(ex.Message)
         End Try
         Try
+            ctx.Response.KeepAlive = False
             ctx.Response.StatusCode = status
             ctx.Response.ContentType = type
             ctx.Response.ContentLength64 = answer.Length

@@ -20,12 +20,18 @@ Public Class StartupTests
         Started()
         SET_CONFIG_STR("IS_HEAD_OFFICE", "1")
         Try
-            Dim program As Process = Process.Start(New ProcessStartInfo("mono", """" & BaseDir & "ImExStore.exe""") With {.UseShellExecute = False})
-            Assert.True(program.WaitForExit(30000))
+            Assert.True(StartProgram().WaitForExit(30000))
         Finally
             SET_CONFIG_STR("IS_HEAD_OFFICE", "0")
         End Try
+        Dim program As Process = StartProgram()
+        Assert.False(program.WaitForExit(15000))
+        program.Kill()
     End Sub
+
+    Private Shared Function StartProgram() As Process
+        Return Process.Start(New ProcessStartInfo("mono", """" & BaseDir & "ImExStore.exe""") With {.UseShellExecute = False})
+    End Function
 
     <Fact>
     Public Sub UpdateSQL_RunsLaterScriptsByBatchAndRecordsOnlyWhenAllRan()

@@ -17,6 +17,7 @@ Friend Module Store
     End Property
 
     Public Function Started() As frmImEx
+        Windows.Forms.WindowsFormsSynchronizationContext.AutoInstall = False ' as MyApplication_Startup does
         Dim form As New frmImEx()
         CallPrivate(form, "frmImEx_Load", form, EventArgs.Empty)
         form.Timer1.Enabled = False
