@@ -141,12 +141,12 @@ Partial Public Class frmImEx
                         Dim FileNamePath As String
                         Dim SQl As String
 
-                        ' ExportedFileNo is the file name without folder or ".xls"; for
-                        ' "B01_X_PSH_7.xls" the rows with "B01_X_PSH_7" are stamped.
+                        ' ExportedFileNo is the file name without folder, ".xls" or ".7z"; for
+                        ' "B01_X_PSH_7.7z" the rows with "B01_X_PSH_7" are stamped.
                         FilenameToBeDeleted = Path.Replace(m_strFolderExport, "")
                         FileNamePath = Path.Replace(m_strFolderExport, "")
 
-                        FilenameToBeDeleted = FilenameToBeDeleted.Replace(".xls", "")
+                        FilenameToBeDeleted = FilenameToBeDeleted.Replace(".xls", "").Replace(".7z", "")
 
                         Dim Splt As String()
                         Dim KodeFileExport As String
