@@ -287,6 +287,7 @@ Partial Public Class frmImEx
                                         End If
                                     Else
                                         blnPasti = True
+                                        blnDownloadGeneral = True
                                     End If
                                 End If
                             Else
