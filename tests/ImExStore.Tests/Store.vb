@@ -33,6 +33,10 @@ Friend Module Store
         Return target.GetType().GetField(name, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(target)
     End Function
 
+    Public Sub SetPrivateField(ByVal target As Object, ByVal name As String, ByVal value As Object)
+        target.GetType().GetField(name, BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(target, value)
+    End Sub
+
     Public Function Scalar(ByVal sql As String) As Object
         Dim rows As DataRowCollection = da_GetDS(sql).Tables(0).Rows
         Return If(rows.Count = 0 OrElse IsDBNull(rows(0)(0)), Nothing, rows(0)(0))
