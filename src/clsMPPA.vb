@@ -14,7 +14,7 @@ Public Class clsMPPA
         If My.Settings.URLMPPA = "" Then Exit Sub
         Try
             Dim strLast As String = GET_CONFIG_STR(LAST_CLOSING_ITEM)
-            Dim dtLast As Date = IIf(strLast = "", New Date(1900, 1, 1), CDate(strLast))
+            Dim dtLast As Date = If(strLast = "", New Date(1900, 1, 1), CDate(strLast))
             Dim dtShift As New DataTable
             Using objConn As New SqlClient.SqlConnection(My.Settings.ConnectionString)
                 Dim objCmd As New SqlClient.SqlCommand("SELECT * FROM T_Shift WHERE BranchID = @BranchID AND ClosingDate > @LastClosing ORDER BY ClosingDate", objConn)
