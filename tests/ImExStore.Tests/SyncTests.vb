@@ -31,8 +31,8 @@ Public Class SyncTests
     End Function
 
     Private Sub Tick(ByVal count2 As Integer, ByVal count As Integer)
-        GetType(frmImEx).GetField("m_intCount2", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(form, count2)
-        GetType(frmImEx).GetField("m_intCount", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(form, count)
+        SetPrivateField(form, "m_intCount2", count2)
+        SetPrivateField(form, "m_intCount", count)
         CallPrivate(form, "Timer1_Tick", form.Timer1, EventArgs.Empty)
     End Sub
 
