@@ -73,6 +73,8 @@ Partial Public Class frmImEx
                         functionReturnValue = ExportDataMember(CDate(oDs.Tables(0).Rows(Row).Item("LastExport")), CDate(oDs.Tables(0).Rows(Row).Item("ScheduleExport")), KodeFileExport, strTableName, strFldNoTrans, strNamaFile, Row)
                     ElseIf strTableName = "M_UserAttendance" Then
                         functionReturnValue = ExportDataAttendance(CDate(oDs.Tables(0).Rows(Row).Item("LastExport")), CDate(oDs.Tables(0).Rows(Row).Item("ScheduleExport")), KodeFileExport, strTableName, strFldNoTrans, strNamaFile, Row)
+                    ElseIf strTableName = "M_Coupon" Then
+                        functionReturnValue = ExportDataVoucher(CDate(oDs.Tables(0).Rows(Row).Item("LastExport")), CDate(oDs.Tables(0).Rows(Row).Item("ScheduleExport")), KodeFileExport, strTableName, strFldNoTrans, strNamaFile, Row)
                     Else
                         If KodeFileExport = "BPH" Or KodeFileExport = "BPD" Or KodeFileExport = "BPY" Or KodeFileExport = "BPSH" Or KodeFileExport = "BPSD" Or KodeFileExport = "BPSY" Or KodeFileExport = "PMD" Then
                             functionReturnValue = ExportDataOther2(CDate(oDs.Tables(0).Rows(Row).Item("LastExport")), CDate(oDs.Tables(0).Rows(Row).Item("ScheduleExport")), KodeFileExport, strTableName, strFldNoTrans, strNamaFile, Row)

@@ -15,7 +15,7 @@ Public Class FileSyncTests
     ' The tables the tests write, emptied before and after each test so that no class finds another's rows.
     Private Shared ReadOnly EmptyTables As String = String.Join(" ", {"I_TableName", "I_ExpHOTableName", "T_TopUpIsmart", "M_Member", "M_GroupMember", "M_AksesGroupMember",
         "M_UserAttendance", "S_BPP", "T_GR", "T_DO", "T_OwnUse", "R_StockMovement", "S_POS", "I_BOM", "M_User", "M_UserAccessGroup", "M_AksesGroup",
-        "M_PriceList", "M_UserBranch", "I_ItemDetail", "T_Transfer", "T_TransferDetail", "T_PODetail", "T_PO"}.Select(Function(t) "DELETE FROM " & t))
+        "M_PriceList", "M_UserBranch", "I_ItemDetail", "T_Transfer", "T_TransferDetail", "T_PODetail", "T_PO", "M_Coupon"}.Select(Function(t) "DELETE FROM " & t))
 
     Public Sub New()
         For Each dir As String In {ExportDir, ImportDir, Download, Path.Combine(Primary, "upload")}
@@ -102,18 +102,20 @@ Public Class FileSyncTests
         Assert.True(da_ExecSQL("INSERT INTO I_TableName VALUES " &
             "('T_TopUpIsmart', 'Top up', 'TUP', 'VoucherSN', '2000-01-01', '1900-01-01', 1), ('M_Member', 'Member', 'MBR', 'MemberID', '2000-01-01', '1900-01-01', 1), " &
             "('M_UserAttendance', 'Attendance', 'ATT', 'ID', '2000-01-01', '1900-01-01', 1), ('S_BPP', 'BPP', 'BPH', 'BPPNo', '2000-01-01', '1900-01-01', 1), " &
-            "('T_GR', 'GR', 'GRH', 'GRNo', '2000-01-01', '1900-01-01', 1), ('T_DO', 'DO', 'DOH', 'DONo', '2000-01-01', '1900-01-01', 1)"))
+            "('T_GR', 'GR', 'GRH', 'GRNo', '2000-01-01', '1900-01-01', 1), ('T_DO', 'DO', 'DOH', 'DONo', '2000-01-01', '1900-01-01', 1), " &
+            "('M_Coupon', 'Voucher', 'VCR', 'CouponNo', '2000-01-01', '1900-01-01', 1)"))
         Assert.True(da_ExecSQL("INSERT INTO T_TopUpIsmart (BranchId, TopUpDate, VoucherSN, ExportedFileNo) VALUES ('B001', '2020-06-01', 'V1', 'ST_B001_TUP_0000000004'), ('B001', '2020-06-01', 'V2', NULL) " &
             "INSERT INTO M_Member (MemberID, GroupMemberID, EntryDate, UpdateDate) VALUES ('M1', 'G1', '2020-06-01', '2020-06-01') " &
             "INSERT INTO M_GroupMember (GroupMemberID) VALUES ('G1') INSERT INTO M_AksesGroupMember (AccessGroupID, GroupMemberID) VALUES ('STORE', 'G1') " &
             "INSERT INTO M_UserAttendance (UserId, BranchId, AttendanceType, AttendanceDateTime) VALUES ('U1', 'B001', 'IN', '2020-06-01') " &
             "INSERT INTO S_BPP (BPPNo, BranchId, BPPDate, ExportedFileNo) VALUES ('P0', 'B001', '2020-06-01', 'ST_B001_BPH_0000000009'), ('P1', 'B001', '2020-06-01', NULL) " &
             "INSERT INTO T_GR (GRNo, BranchID) VALUES ('GR1', 'B001') INSERT INTO T_DO (DONo, BranchID) VALUES ('DO1', 'B001') " &
-            "INSERT INTO R_StockMovement (BranchID, TransactionNo, TransactionDateTime) VALUES ('B001', 'GR1', '2020-06-01')"))
+            "INSERT INTO R_StockMovement (BranchID, TransactionNo, TransactionDateTime) VALUES ('B001', 'GR1', '2020-06-01') " &
+            "INSERT INTO M_Coupon (CouponNo, POSNo, BranchId, EntryDate) VALUES ('C1', 'S1', 'B001', '2020-06-01')"))
 
         form.ExportData()
 
-        Assert.Equal({"ST_B001_ATT_0000000001.7z", "ST_B001_BPH_0000000010.7z", "ST_B001_GRH_0000000001.7z", "ST_B001_MBR.7z", "ST_B001_TUP_0000000005.7z"}, Names(ExportDir))
+        Assert.Equal({"ST_B001_ATT_0000000001.7z", "ST_B001_BPH_0000000010.7z", "ST_B001_GRH_0000000001.7z", "ST_B001_MBR.7z", "ST_B001_TUP_0000000005.7z", "ST_B001_VCR.7z"}, Names(ExportDir))
         Assert.Equal("ST_B001_TUP_0000000005;ST_B001_ATT_0000000001;ST_B001_BPH_0000000010;ST_B001_GRH_0000000001;", Rows("SELECT ExportedFileNo FROM T_TopUpIsmart WHERE VoucherSN = 'V2' " &
             "UNION ALL SELECT ExportedFileNo FROM M_UserAttendance UNION ALL SELECT ExportedFileNo FROM S_BPP WHERE BPPNo = 'P1' UNION ALL SELECT ExportedFileNo FROM T_GR UNION ALL SELECT ExportedFileNo FROM T_DO"))
         Assert.Equal("T_DO", Rows("SELECT TableName FROM I_TableName WHERE LastExport = '2000-01-01'"))

@@ -16,6 +16,15 @@ Public Class StartupTests
     End Sub
 
     <Fact>
+    Public Sub Start_ShowsTheDatesThatTheLastRunSaved()
+        Dim saved As Date = #3/4/2025 5:06:07 AM#
+        Settings.LastImport = saved
+        Settings.Save()
+        Settings.Reload()
+        Assert.Equal(Format(saved, "dd MMM yyyy HH:mm:ss"), Started().txtLastImport.Text)
+    End Sub
+
+    <Fact>
     Public Sub Start_RefusesAHeadOfficeDatabase()
         Started()
         SET_CONFIG_STR("IS_HEAD_OFFICE", "1")
