@@ -130,13 +130,15 @@ Partial Public Class frmImEx
                                         " WHERE TableName =" & pc_StrToSQL(strTableName)
                                 da_ExecSQL(strSQL)
                                 ' True only when a file was written. Not being due, having no
-                                ' changes or no rows, or any exception caught below all return
-                                ' False and leave LastExport unchanged.
+                                ' changes or no rows, or any exception caught and logged below all
+                                ' return False and leave LastExport unchanged.
                                 blnReturn = True
                                 '=============================================
                             End If
                         Catch ex As Exception
-
+                            modLog.ErrLog(ex.Message, "ExportDataTopUp")
+                        Finally
+                            If appExcel IsNot Nothing Then appExcel.Dispose()
                         End Try
                     End If
                 End If
@@ -177,9 +179,10 @@ Partial Public Class frmImEx
                             " JOIN M_GroupMember g ON m.GroupMemberID = g.GroupMemberID " & _
                             " JOIN M_AksesGroupMember a on a.GroupMemberID = g.GroupMemberID " & _
                             " WHERE a.AccessGroupID <> 'MASTER' " & _
-                            " AND m.UpdateDate >= '" & LastExport.ToString("yyyy-MM-dd") & "'"
-                            ' Compares only the date part of LastExport, so rows updated earlier
-                            ' on the same day are exported again. DISTINCT keeps a member once
+                            " AND CASE WHEN m.UpdateDate IS NULL THEN m.EntryDate ELSE m.UpdateDate END >= '" & LastExport.ToString("yyyy-MM-dd") & "'"
+                            ' As in the change check above, a member never updated counts from its
+                            ' EntryDate. Compares only the date part of LastExport, so rows updated
+                            ' earlier on the same day are exported again. DISTINCT keeps a member once
                             ' when its group has several non-MASTER access rows.
                             Dim dsData As DataSet = da_GetDS(strSQL)
                             If (dsData.Tables(0).Rows.Count > 0) Then
@@ -246,7 +249,9 @@ Partial Public Class frmImEx
                                 '=============================================
                             End If
                         Catch ex As Exception
-
+                            modLog.ErrLog(ex.Message, "ExportDataMember")
+                        Finally
+                            If appExcel IsNot Nothing Then appExcel.Dispose()
                         End Try
                     End If
                 End If

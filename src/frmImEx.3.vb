@@ -54,9 +54,9 @@ Partial Public Class frmImEx
                     ' Nothing is exported unless some row changed after LastExport.
                     If LastExport < objRsLastUpdate.Tables(0).Rows(0).Item("LastChange") Then
 
+                        Dim xlWorkBook As ExcelPackage
                         Try
 
-                            Dim xlWorkBook As ExcelPackage
                             Dim xlWorkSheet As ExcelWorksheet
                             Dim xlWorkBooks As ExcelWorkbook
                             Dim strFileName As String
@@ -147,7 +147,7 @@ Partial Public Class frmImEx
                                              " WHERE TableName =" & pc_StrToSQL(strTableName)
                                 da_ExecSQL(strExecute)
 
-                                ' Any exception above is swallowed and the method returns False.
+                                ' Any exception above is logged and the method returns False.
                                 ' LastExport is then left as it was, so the export is tried again
                                 ' on a later run.
                                 IsExport = True
@@ -155,6 +155,9 @@ Partial Public Class frmImEx
                             End If
 
                         Catch ex As Exception
+                            modLog.ErrLog(ex.Message, "ExportDataVoucher")
+                        Finally
+                            If xlWorkBook IsNot Nothing Then xlWorkBook.Dispose()
                         End Try
 
                     End If
@@ -197,9 +200,9 @@ Partial Public Class frmImEx
 
                     If LastExport < objRsLastUpdate.Tables(0).Rows(0).Item("LastChange") Then
 
+                        Dim xlWorkBook As ExcelPackage
                         Try
 
-                            Dim xlWorkBook As ExcelPackage
                             Dim xlWorkSheet As ExcelWorksheet
                             Dim xlWorkBooks As ExcelWorkbook
                             Dim strFileName As String
@@ -325,6 +328,9 @@ Partial Public Class frmImEx
 
                             End If
                         Catch ex As Exception
+                            modLog.ErrLog(ex.Message, "ExportDataAttendance")
+                        Finally
+                            If xlWorkBook IsNot Nothing Then xlWorkBook.Dispose()
                         End Try
 
                     End If

@@ -157,10 +157,13 @@ Partial Public Class frmImEx
 
 
             Catch ex As Exception
+                modLog.ErrLog(ex.Message, "ExportDataOther2")
+            Finally
+                If xlPackage IsNot Nothing Then xlPackage.Dispose()
             End Try
         End If
 
-        ' False when the export is not yet due, when there are no rows, or when any step throws.
+        ' False when the export is not yet due, when there are no rows, or when any step throws (logged).
         Return blnOK
     End Function
 
@@ -300,6 +303,9 @@ Partial Public Class frmImEx
 
 
             Catch ex As Exception
+                modLog.ErrLog(ex.Message, "ExportDataOther")
+            Finally
+                If xlPackage IsNot Nothing Then xlPackage.Dispose()
             End Try
         End If
 

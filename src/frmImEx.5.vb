@@ -51,6 +51,7 @@ Partial Public Class frmImEx
                 PBLoading.Minimum = 0
                 PBLoading.Maximum = oDs.Tables(0).Rows.Count
                 For Row = 0 To oDs.Tables(0).Rows.Count - 1
+                  Try
                     strTableName = oDs.Tables(0).Rows(Row).Item("TableName")
                     strFldNoTrans = oDs.Tables(0).Rows(Row).Item("FldNoTrans")
                     KodeFileExport = oDs.Tables(0).Rows(Row).Item("KodeFileExport")
@@ -83,6 +84,11 @@ Partial Public Class frmImEx
                             functionReturnValue = ExportDataOther(CDate(oDs.Tables(0).Rows(Row).Item("LastExport")), CDate(oDs.Tables(0).Rows(Row).Item("ScheduleExport")), KodeFileExport, strTableName, strFldNoTrans, strNamaFile, Row)
                         End If
                     End If
+                  Catch ex As Exception
+                    ' A table that fails, such as a row with a null field, is logged and the
+                    ' tables after it are still exported.
+                    modLog.ErrLog(ex.Message, "ExportData")
+                  End Try
                 Next
             End If
         Catch
@@ -152,9 +158,9 @@ Partial Public Class frmImEx
 
                         Dim Splt As String()
                         Dim KodeFileExport As String
-                        ' The code is the third "_" segment of the full path, so any underscore in
-                        ' the export folder path shifts the index and picks the wrong code.
-                        Splt = Path.ToString.Trim.Split("_")
+                        ' The code is the third "_" segment of the file name, whatever the export
+                        ' folder is called.
+                        Splt = FileNamePath.ToString.Trim.Split("_")
                         KodeFileExport = Splt(2)
                         If KodeFileExport = "PSH" Or KodeFileExport = "POS" Then
                             SQl = "UPDATE S_POS SET UploadDateTime = " & modProcess.pc_StrToSQL(Now) & " WHERE ExportedFileNo = " & modProcess.pc_StrToSQL(FilenameToBeDeleted)
@@ -243,6 +249,7 @@ Partial Public Class frmImEx
             ' Only a lock on a list file, recognised by message text, stops the run; other delete
             ' errors fall through to the download.
             If ex.Message.Contains("because it is being used by another process.") Then
+                Threading.Thread.CurrentThread.CurrentCulture = oCulture
                 Exit Sub
             End If
         End Try
@@ -305,10 +312,10 @@ Partial Public Class frmImEx
                         ' Names that resolve outside the import folder, such as "..\x.xls", are
                         ' skipped.
                         If blnPasti AndAlso IsInImportFolder(Path) Then
-                            If File.Exists(m_strFolderImport + Path) Then
-                                My.Computer.FileSystem.DeleteFile(m_strFolderImport + Path)
-                            End If
                             Try
+                                If File.Exists(m_strFolderImport + Path) Then
+                                    My.Computer.FileSystem.DeleteFile(m_strFolderImport + Path)
+                                End If
                                 My.Computer.Network.DownloadFile(HttpAddrDownload & Path, m_strFolderImport + Path)
                                 Dim dFile As New FileInfo(m_strFolderImport + Path)
 
@@ -344,10 +351,10 @@ Partial Public Class frmImEx
                         ' it.
                         Path = sr.ReadLine
                         If IsInImportFolder(Path) Then
-                            If File.Exists(m_strFolderImport + Path) Then
-                                My.Computer.FileSystem.DeleteFile(m_strFolderImport + Path)
-                            End If
                             Try
+                                If File.Exists(m_strFolderImport + Path) Then
+                                    My.Computer.FileSystem.DeleteFile(m_strFolderImport + Path)
+                                End If
                                 My.Computer.Network.DownloadFile(HttpAddrDownload & Path, m_strFolderImport + Path)
 
                                 Dim wClient As New WebClient()
@@ -402,7 +409,7 @@ Partial Public Class frmImEx
         Dim strSql As String = ""
         Dim functionReturnValue As Boolean = False
         Try
-            Dim objExcel As New ExcelPackage(New System.IO.FileInfo(m_strFolderImport + Trim(FileName)))
+            Using objExcel As New ExcelPackage(New System.IO.FileInfo(m_strFolderImport + Trim(FileName)))
             If Not IsNothing(objExcel) Then
                 Dim oBook As ExcelWorkbook
                 Dim oSheet As ExcelWorksheet
@@ -451,6 +458,7 @@ Partial Public Class frmImEx
                     My.Computer.FileSystem.DeleteFile(m_strFolderImport + Trim(FileName))
                 End If
             End If
+            End Using
         Catch ex As Exception
 
         End Try

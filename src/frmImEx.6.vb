@@ -22,7 +22,7 @@ Partial Public Class frmImEx
         Dim m_blnTrrImport As Boolean
         m_blnTrrImport = FileName.Contains("_TRR_")
         Try
-            Dim pxlPackage As New ExcelPackage(New System.IO.FileInfo(m_strFolderImport & Trim(FileName)))
+            Using pxlPackage As New ExcelPackage(New System.IO.FileInfo(m_strFolderImport & Trim(FileName)))
             If Not IsNothing(pxlPackage) Then
                 Dim wkBook As ExcelWorkbook = pxlPackage.Workbook
                 Dim wkSheet As ExcelWorksheet = wkBook.Worksheets(1)
@@ -65,7 +65,9 @@ Partial Public Class frmImEx
 
                 If blnOK Then My.Computer.FileSystem.DeleteFile(m_strFolderImport & Trim(FileName))
             End If
+            End Using
         Catch ex As Exception
+            modLog.ErrLog(ex.Message, "ImportDataTransfer")
         End Try
         Return blnOK
     End Function
@@ -82,7 +84,7 @@ Partial Public Class frmImEx
         Dim strSQL_Values As String = ""
         Dim blnOK As Boolean = False
         Try
-            Dim pxlPackage As New ExcelPackage(New System.IO.FileInfo(m_strFolderImport & Trim(FileName)))
+            Using pxlPackage As New ExcelPackage(New System.IO.FileInfo(m_strFolderImport & Trim(FileName)))
             If Not IsNothing(pxlPackage) Then
                 Dim wkBook As ExcelWorkbook = pxlPackage.Workbook
                 Dim wkSheet As ExcelWorksheet = wkBook.Worksheets(1)
@@ -116,7 +118,9 @@ Partial Public Class frmImEx
 
                 If blnOK Then My.Computer.FileSystem.DeleteFile(m_strFolderImport & Trim(FileName))
             End If
+            End Using
         Catch ex As Exception
+            modLog.ErrLog(ex.Message, "ImportDataTransferDetail")
         End Try
         Return blnOK
     End Function

@@ -72,21 +72,20 @@ Partial Public Class frmImEx
 
             ' This scan runs after extraction, so files just unpacked from archives are included.
             For Each sFile As String In Directory.GetFiles(m_strFolderImport)
-                ' Names containing "~$" are Excel lock files and are skipped. The ".xls" test also
-                ' matches ".xlsx".
-                If sFile.Contains(".xls") And Not sFile.Contains("~$") Then
+                ' Names containing "~$" are Excel lock files and are skipped, as are names with no
+                ' "_", which name no table. The ".xls" test also matches ".xlsx".
+                If sFile.Contains(".xls") And Not sFile.Contains("~$") And Path.GetFileName(sFile).Contains("_") Then
                     ds_tmp.Tables(0).Rows.Add()
                     sFile = sFile.Replace(m_strFolderImport, "")
                     ' GetFiles returns full paths, and removing the folder prefix leaves the bare
                     ' name. With branch "001", "X_001_ITEM.xls" gives BranchID "001" and table
                     ' code "ITEM". "X_ITEM.xls" gives table code "ITEM" under this store's branch.
-                    ' At least one "_" is required.
                     If sFile.ToString.Trim.Split("_"c)(1) <> m_strBranchID Then
                         ds_tmp.Tables(0).Rows(ds_tmp.Tables(0).Rows.Count - 1)("BranchID") = m_strBranchID
-                        ds_tmp.Tables(0).Rows(ds_tmp.Tables(0).Rows.Count - 1)("TableName") = sFile.ToString.Trim.Split("_"c)(1).Replace(".xls", "")
+                        ds_tmp.Tables(0).Rows(ds_tmp.Tables(0).Rows.Count - 1)("TableName") = sFile.ToString.Trim.Split("_"c)(1).Replace(".xlsx", "").Replace(".xls", "")
                     Else
                         ds_tmp.Tables(0).Rows(ds_tmp.Tables(0).Rows.Count - 1)("BranchID") = sFile.ToString.Trim.Split("_"c)(1)
-                        ds_tmp.Tables(0).Rows(ds_tmp.Tables(0).Rows.Count - 1)("TableName") = sFile.ToString.Trim.Split("_"c)(2).Replace(".xls", "")
+                        ds_tmp.Tables(0).Rows(ds_tmp.Tables(0).Rows.Count - 1)("TableName") = sFile.ToString.Trim.Split("_"c)(2).Replace(".xlsx", "").Replace(".xls", "")
                     End If
                     ds_tmp.Tables(0).Rows(ds_tmp.Tables(0).Rows.Count - 1)("FileName") = sFile
                     ds_tmp.Tables(0).Rows(ds_tmp.Tables(0).Rows.Count - 1)("Priority") = -99
@@ -118,7 +117,7 @@ Partial Public Class frmImEx
             For n = 0 To dv.ToTable.Rows.Count - 1
                 Try
                     Dim dt_FileExport As DataTable = dv.ToTable
-                    Dim excel As OfficeOpenXml.ExcelPackage = New OfficeOpenXml.ExcelPackage(New FileInfo((Trim(m_strFolderImport & dv.ToTable.Rows(n)("FileName")))))
+                    Using excel As OfficeOpenXml.ExcelPackage = New OfficeOpenXml.ExcelPackage(New FileInfo((Trim(m_strFolderImport & dv.ToTable.Rows(n)("FileName")))))
                     If Not IsNothing(excel) Then
                         Dim workBook As OfficeOpenXml.ExcelWorkbook = excel.Workbook
                         Dim currentWorksheet As OfficeOpenXml.ExcelWorksheet = workBook.Worksheets.Item(1)
@@ -293,7 +292,7 @@ Partial Public Class frmImEx
                                         ' whole table before inserting, so that file replaces the
                                         ' table. Any other number appends. The name must have at
                                         ' least three "_" parts.
-                                        If dt_FileExport.Rows(n)("FileName").ToString().Trim().Split("_"c)(2).Replace(".xls", "") = "0000000001" Then
+                                        If dt_FileExport.Rows(n)("FileName").ToString().Trim().Split("_"c)(2).Replace(".xlsx", "").Replace(".xls", "") = "0000000001" Then
                                             strSQL = "DELETE FROM " & dt_FileExport.Rows(n)("DBTableName") & vbNewLine & vbNewLine
                                         Else
                                             strSQL = ""
@@ -336,7 +335,7 @@ Partial Public Class frmImEx
                                         End While
                                         ' The same "0000000001" rule applies here: that file
                                         ' clears the table first, and other files only append.
-                                        If dt_FileExport.Rows(n)("FileName").ToString().Trim().Split("_"c)(2).Replace(".xls", "") = "0000000001" Then
+                                        If dt_FileExport.Rows(n)("FileName").ToString().Trim().Split("_"c)(2).Replace(".xlsx", "").Replace(".xls", "") = "0000000001" Then
                                             strSQL = "DELETE FROM " & dt_FileExport.Rows(n)("DBTableName") & vbNewLine & vbNewLine
                                         Else
                                             strSQL = ""
@@ -464,6 +463,7 @@ Partial Public Class frmImEx
                         ' DoEvents lets the form repaint the new progress before the next file.
                         Application.DoEvents()
                     End If
+                    End Using
                     dt_FileExport = Nothing
                 Catch ex As Exception
 

@@ -166,6 +166,7 @@ Partial Public Class frmImEx
             End If
 
         Catch ex As Exception
+            modLog.ErrLog(ex.Message, "Timer1")
         End Try
         m_intCount2 = m_intCount2 + 1
 
@@ -179,21 +180,23 @@ Partial Public Class frmImEx
 
                 Try
                     ExportData()
-                Catch
+                Catch ex As Exception
+                    modLog.ErrLog(ex.Message, "ExportData")
                 End Try
 
 
                 Try
                     ' The schedule time is read as a duration: an upload schedule of 01:30 means
                     ' run once 90 minutes have passed since the time in txtLastUpload. If that
-                    ' text is not a date, CDate throws and only this step is skipped.
+                    ' text is not a date, CDate throws and only this step is skipped and logged.
                     If DateDiff(DateInterval.Minute, CDate(txtLastUpload.Text), m_dtTime) >= m_dtScheduleUpload.Hour * 60 + m_dtScheduleUpload.Minute Then
                         ' This sleep blocks the UI thread for one second before each scheduled
                         ' transfer.
                         Thread.Sleep(1000)
                         UploadData()
                     End If
-                Catch
+                Catch ex As Exception
+                    modLog.ErrLog(ex.Message, "UploadData")
                 End Try
 
                 Try
@@ -201,7 +204,8 @@ Partial Public Class frmImEx
                         Thread.Sleep(1000)
                         DownloadData()
                     End If
-                Catch
+                Catch ex As Exception
+                    modLog.ErrLog(ex.Message, "DownloadData")
                 End Try
 
                 Try
@@ -210,7 +214,8 @@ Partial Public Class frmImEx
                         ImportData()
 
                     End If
-                Catch
+                Catch ex As Exception
+                    modLog.ErrLog(ex.Message, "ImportData")
                 End Try
 
             End If
@@ -283,6 +288,7 @@ Partial Public Class frmImEx
             pingx.device.TVID = tvID
 
             SvcImex.branchPing(pingx)
+            SvcImex.Close()
 
 
         Catch

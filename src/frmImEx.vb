@@ -283,6 +283,7 @@ Partial Public Class frmImEx
             If Diagnostics.Process.GetProcessesByName( _
                 Diagnostics.Process.GetCurrentProcess.ProcessName).Length > 1 Then
                 Application.Exit()
+                Exit Sub
             End If
 
             ' A staged EPPlus.dll is moved into place only when none is present there yet.
@@ -389,6 +390,7 @@ Partial Public Class frmImEx
             _excelWorkBook = ep.Workbook
             _excelWorkSheet = _excelWorkBook.Worksheets(1)
         End If
+        ep.Dispose()
 
         Try
 
@@ -408,6 +410,7 @@ Partial Public Class frmImEx
 
             proc = Process.Start(processInfo)
             proc.WaitForExit()
+            proc.Dispose()
             Threading.Thread.Sleep(500)
 
 
@@ -416,7 +419,7 @@ Partial Public Class frmImEx
                 My.Computer.FileSystem.DeleteFile(strfilenamePath)
             End If
         Catch ex As Exception
-
+            modLog.ErrLog(ex.Message, "FinalizeExport")
         End Try
 
     End Sub

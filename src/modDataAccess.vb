@@ -54,9 +54,10 @@ Module modDataAccess
             objConn.Close()
             Return True
         Catch ex As Exception
-            ' objTrans is still Nothing if Open or BeginTransaction failed, so Rollback runs only
-            ' when a transaction exists.
-            If objTrans IsNot Nothing Then objTrans.Rollback()
+            ' objTrans is still Nothing if Open or BeginTransaction failed, and its Connection is
+            ' Nothing once the server has rolled it back, so Rollback runs only when a transaction
+            ' is still open.
+            If objTrans IsNot Nothing AndAlso objTrans.Connection IsNot Nothing Then objTrans.Rollback()
             objTrans = Nothing
             objConn.Close()
             ModLog.ErrLog(ex.Message, "da_ExecSQL")
@@ -84,7 +85,7 @@ Module modDataAccess
             objConn.Close()
             Return True
         Catch ex As Exception
-            If objTrans IsNot Nothing Then objTrans.Rollback()
+            If objTrans IsNot Nothing AndAlso objTrans.Connection IsNot Nothing Then objTrans.Rollback()
             objTrans = Nothing
             objConn.Close()
             ModLog.ErrLog(ex.Message, "da_ExecSQL")
@@ -141,7 +142,7 @@ Module modDataAccess
             objConn.Close()
             Return True
         Catch ex As Exception
-            If objTrans IsNot Nothing Then objTrans.Rollback()
+            If objTrans IsNot Nothing AndAlso objTrans.Connection IsNot Nothing Then objTrans.Rollback()
             objTrans = Nothing
             objConn.Close()
             ModLog.ErrLog(ex.Message, "da_ExecSQLArr")
@@ -178,6 +179,7 @@ Module modDataAccess
     End Function
 
     Function da_CheckConnFile(ByRef pi_strServer As String, ByRef pi_strUserNm As String, ByRef pi_strPassword As String, ByRef pi_strDatabase As String, ByRef pi_intWA As Integer) As Boolean
+        Dim textReader As System.IO.StreamReader = Nothing
         Try
             ' The outputs are reset first, so callers see empty values and 0 when the file is
             ' missing.
@@ -188,7 +190,6 @@ Module modDataAccess
             pi_intWA = 0
 
             If System.IO.File.Exists(System.AppDomain.CurrentDomain.BaseDirectory & "Connection.dat") Then
-                Dim textReader As System.IO.StreamReader
                 textReader = System.IO.File.OpenText(System.AppDomain.CurrentDomain.BaseDirectory & "Connection.dat")
                 ' The file holds five encrypted lines in this order: server, user, password,
                 ' database, security flag.
@@ -196,8 +197,8 @@ Module modDataAccess
                 pi_strUserNm = pc_Decryption(textReader.ReadLine)
                 pi_strPassword = pc_Decryption(textReader.ReadLine)
                 pi_strDatabase = pc_Decryption(textReader.ReadLine)
-                ' A flag that is not numeric throws, and the function returns False even though
-                ' the earlier outputs are already filled.
+                ' A flag that is not numeric throws, and the function closes the file and returns
+                ' False even though the earlier outputs are already filled.
                 pi_intWA = CInt(pc_Decryption(textReader.ReadLine))
                 textReader.Close()
                 Return True
@@ -205,6 +206,7 @@ Module modDataAccess
                 Return False
             End If
         Catch ex As Exception
+            If textReader IsNot Nothing Then textReader.Close()
             Return False
         End Try
 

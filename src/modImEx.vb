@@ -615,7 +615,7 @@ Module modImEx
             pbar.Value = 19
             Dim res15 As ServiceImEx.POList = up.getPO(token, branchId)
             Do While res15.po.Length > 0
-                Dim status(res15.po.Length) As ServiceImEx.ImExStatusData
+                Dim status(res15.po.Length - 1) As ServiceImEx.ImExStatusData
                 Dim cnt As Integer = 0
                 For Each x As ServiceImEx.POData In res15.po
                     Dim s As New ServiceImEx.ImExStatusData
@@ -650,7 +650,7 @@ Module modImEx
             pbar.Value = 20
             Dim res16 As ServiceImEx.PBList = up.getPB(token, branchId)
             Do While res16.pb.Length > 0
-                Dim status(res16.pb.Length) As ServiceImEx.ImExStatusData
+                Dim status(res16.pb.Length - 1) As ServiceImEx.ImExStatusData
                 Dim cnt As Integer = 0
                 For Each x As ServiceImEx.PBData In res16.pb
                     Dim s As New ServiceImEx.ImExStatusData
@@ -685,7 +685,7 @@ Module modImEx
             pbar.Value = 21
             Dim res16a As ServiceImEx.TransferList = up.getTransfer(token, branchId)
             Do While res16a.transfer.Length > 0
-                Dim status(res16a.transfer.Length) As ServiceImEx.ImExStatusData
+                Dim status(res16a.transfer.Length - 1) As ServiceImEx.ImExStatusData
                 Dim cnt As Integer = 0
                 For Each x As ServiceImEx.TransferData In res16a.transfer
                     Dim s As New ServiceImEx.ImExStatusData
@@ -720,7 +720,7 @@ Module modImEx
             pbar.Value = 22
             Dim resGet As ServiceImEx.ReceiveList = up.getReceive(token, branchId)
             Do While resGet.receive.Length > 0
-                Dim status(resGet.receive.Length) As ServiceImEx.ImExStatusData
+                Dim status(resGet.receive.Length - 1) As ServiceImEx.ImExStatusData
                 Dim cnt As Integer = 0
                 For Each x As ServiceImEx.T_Transfer In resGet.receive
                     Dim s As New ServiceImEx.ImExStatusData
@@ -769,7 +769,7 @@ Module modImEx
             pbar.Value = 24
             Dim res22 As ServiceImEx.SOList = up.getSO(token, branchId)
             Do While res22.so.Length > 0
-                Dim status(res22.so.Length) As ServiceImEx.ImExStatusData
+                Dim status(res22.so.Length - 1) As ServiceImEx.ImExStatusData
                 Dim cnt As Integer = 0
                 For Each x As ServiceImEx.SOData In res22.so
                     Dim s As New ServiceImEx.ImExStatusData
@@ -829,7 +829,7 @@ Module modImEx
             End If
             Dim resGet As ServiceImEx.PriceChangeList = up.getPriceChange(token, branchId, dt)
             Do While resGet.pc.Length > 0
-                Dim status(resGet.pc.Length) As ServiceImEx.ImExStatusData
+                Dim status(resGet.pc.Length - 1) As ServiceImEx.ImExStatusData
                 Dim cnt As Integer = 0
                 For Each x As ServiceImEx.PriceChangeData In resGet.pc
                     Dim s As New ServiceImEx.ImExStatusData
@@ -839,7 +839,7 @@ Module modImEx
                     For Each y In x.details
                         sql1 = imex_UnionValues(sql1, y)
                     Next
-                    Dim strSQL2 As String = imex_InsertCheckJoin("T_PriceChangeDetail", x.details(0), sql1, "PriceChangeNo")
+                    Dim strSQL2 As String = If(x.details.Length > 0, imex_InsertCheckJoin("T_PriceChangeDetail", x.details(0), sql1, "PriceChangeNo"), "")
                     If da_ExecSQL(strSQL1 & strSQL2) Then
                         s.success = 1
                     Else
@@ -1473,7 +1473,8 @@ Module modImEx
                         dtTarget = dtTarget.AddDays(1)
                     Loop
                 End If
-            Catch
+            Catch ex As Exception
+                ModLog.ErrLog(ex.Message, "SyncStockOnHand")
             End Try
             Try
                 pbar.Value = 20
@@ -1492,7 +1493,8 @@ Module modImEx
                     imex_UpdateExport(sts, "R_StockOnHand", "StockOnHandID")
                     updateLastExport()
                 End If
-            Catch
+            Catch ex As Exception
+                ModLog.ErrLog(ex.Message, "Export_R_StockOnHand")
             End Try
 
         End If

@@ -105,7 +105,7 @@ Public Class FileSyncTests
             "('T_GR', 'GR', 'GRH', 'GRNo', '2000-01-01', '1900-01-01', 1), ('T_DO', 'DO', 'DOH', 'DONo', '2000-01-01', '1900-01-01', 1), " &
             "('M_Coupon', 'Voucher', 'VCR', 'CouponNo', '2000-01-01', '1900-01-01', 1)"))
         Assert.True(da_ExecSQL("INSERT INTO T_TopUpIsmart (BranchId, TopUpDate, VoucherSN, ExportedFileNo) VALUES ('B001', '2020-06-01', 'V1', 'ST_B001_TUP_0000000004'), ('B001', '2020-06-01', 'V2', NULL) " &
-            "INSERT INTO M_Member (MemberID, GroupMemberID, EntryDate, UpdateDate) VALUES ('M1', 'G1', '2020-06-01', '2020-06-01') " &
+            "INSERT INTO M_Member (MemberID, GroupMemberID, EntryDate, UpdateDate) VALUES ('M1', 'G1', '2020-06-01', NULL) " &
             "INSERT INTO M_GroupMember (GroupMemberID) VALUES ('G1') INSERT INTO M_AksesGroupMember (AccessGroupID, GroupMemberID) VALUES ('STORE', 'G1') " &
             "INSERT INTO M_UserAttendance (UserId, BranchId, AttendanceType, AttendanceDateTime) VALUES ('U1', 'B001', 'IN', '2020-06-01') " &
             "INSERT INTO S_BPP (BPPNo, BranchId, BPPDate, ExportedFileNo) VALUES ('P0', 'B001', '2020-06-01', 'ST_B001_BPH_0000000009'), ('P1', 'B001', '2020-06-01', NULL) " &
@@ -122,9 +122,28 @@ Public Class FileSyncTests
     End Sub
 
     <Fact>
+    Public Sub Export_LogsATableThatFails_AndStillExportsTheTablesAfterIt()
+        Assert.True(da_ExecSQL("INSERT INTO I_TableName VALUES ('T_OwnUse', NULL, 'OUH', 'OwnUseNo', '2000-01-01', '1900-01-01', 1), " &
+            "('T_DO', 'DO', 'DOH', 'NoSuchColumn', '2000-01-01', '1900-01-01', 1), ('T_GR', 'GR', 'GRH', 'GRNo', '2000-01-01', '1900-01-01', 1)"))
+        Assert.True(da_ExecSQL("INSERT INTO T_GR (GRNo, BranchID) VALUES ('GR1', 'B001') INSERT INTO R_StockMovement (BranchID, TransactionNo, TransactionDateTime) VALUES ('B001', 'GR1', '2020-06-01')"))
+        Dim log As String = Path.Combine(BaseDir, "ImExLog", "ErrorLog.txt")
+        Dim logBefore As Integer = If(File.Exists(log), File.ReadAllText(log).Length, 0)
+
+        form.ExportData()
+
+        Assert.Equal({"ST_B001_GRH_0000000001.7z"}, Names(ExportDir))
+        Dim logged As String = File.ReadAllText(log).Substring(logBefore)
+        Assert.Contains("/ExportData : ", logged)
+        Assert.Contains("/ExportDataOther : ", logged)
+    End Sub
+
+    <Fact>
     Public Sub Upload_KeepsAFileWhoseAnswerIsNotItsLength_StampsAndDeletesItOnceTheHeadOfficeKeepsIt()
         Assert.True(da_ExecSQL("INSERT INTO S_POS (POSNo, BranchId, ExportedFileNo) VALUES ('S1', 'B001', 'ST_B001_PSH_0000000001')"))
-        Dim file As String = Path.Combine(ExportDir, "ST_B001_PSH_0000000001.7z"), data As Byte() = {55, 122, 0, 13, 10, 255}
+        Dim dir As String = Path.Combine(ExportDir, "out_1") & Path.DirectorySeparatorChar ' the code is read from the name, not the folder
+        Directory.CreateDirectory(dir)
+        SetPrivateField(form, "m_strFolderExport", dir)
+        Dim file As String = Path.Combine(dir, "ST_B001_PSH_0000000001.7z"), data As Byte() = {55, 122, 0, 13, 10, 255}
         IO.File.WriteAllBytes(file, data)
         SetPrivateField(form, "HttpAddr", Settings.URLPing)
         form.UploadData()
@@ -175,7 +194,7 @@ Public Class FileSyncTests
         Sheet(ImportDir, "HO_UAG_0000000001.xls", "UserId,AksesGroupCode", "U3,STORE", "UX,STORE")
         Sheet(ImportDir, "HO_MBR_0000000001.xls", "MemberID,GroupMemberID", "M1,G2", "M2,G1")
         Sheet(ImportDir, "HO_PRL_0000000001.xls", "SupplierID,ItemId,UpdateDate", "S1,I1,2026-02-01", "S1,I2,2026-02-01")
-        Sheet(ImportDir, "HO_UBR_0000000001.xls", "UserId,BranchID", "U1,B001")
+        Sheet(ImportDir, "HO_UBR_0000000001.xlsx", "UserId,BranchID", "U1,B001")
         Sheet(ImportDir, "HO_B001_IDT_0000000001.xls", "ItemId,BranchID,COGS,SellingPrice,UpdateDate", "I1,B001,7,12,2026-02-01", "I2,B001,3,4,2026-02-01")
         Sheet(ImportDir, "HO_B001_TRF_0000000001.xls", "TransNo,Remark", "T1,new", "T2,new")
         Sheet(ImportDir, "HO_B001_TRD_0000000001.xls", "TransNo,ItemID", "T1,I1", "T2,I1")
