@@ -126,15 +126,14 @@ Public Class FileSyncTests
         Assert.True(da_ExecSQL("INSERT INTO I_TableName VALUES ('T_OwnUse', NULL, 'OUH', 'OwnUseNo', '2000-01-01', '1900-01-01', 1), " &
             "('T_DO', 'DO', 'DOH', 'NoSuchColumn', '2000-01-01', '1900-01-01', 1), ('T_GR', 'GR', 'GRH', 'GRNo', '2000-01-01', '1900-01-01', 1)"))
         Assert.True(da_ExecSQL("INSERT INTO T_GR (GRNo, BranchID) VALUES ('GR1', 'B001') INSERT INTO R_StockMovement (BranchID, TransactionNo, TransactionDateTime) VALUES ('B001', 'GR1', '2020-06-01')"))
-        Dim log As String = Path.Combine(BaseDir, "ImExLog", "ErrorLog.txt")
-        Dim logBefore As Integer = If(File.Exists(log), File.ReadAllText(log).Length, 0)
+        Dim logBefore As Integer = Logged().Length
 
         form.ExportData()
 
         Assert.Equal({"ST_B001_GRH_0000000001.7z"}, Names(ExportDir))
-        Dim logged As String = File.ReadAllText(log).Substring(logBefore)
-        Assert.Contains("/ExportData : ", logged)
-        Assert.Contains("/ExportDataOther : ", logged)
+        Dim log As String = Logged().Substring(logBefore)
+        Assert.Contains("/ExportData : ", log)
+        Assert.Contains("/ExportDataOther : ", log)
     End Sub
 
     <Fact>

@@ -37,6 +37,11 @@ Friend Module Store
         target.GetType().GetField(name, BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(target, value)
     End Sub
 
+    ''' <summary>What the program has logged so far.</summary>
+    Public Function Logged() As String
+        Return Stored(Path.Combine(BaseDir, "ImExLog"), "ErrorLog.txt")
+    End Function
+
     Public Function Scalar(ByVal sql As String) As Object
         Dim rows As DataRowCollection = da_GetDS(sql).Tables(0).Rows
         Return If(rows.Count = 0 OrElse IsDBNull(rows(0)(0)), Nothing, rows(0)(0))

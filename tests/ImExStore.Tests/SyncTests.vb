@@ -26,10 +26,6 @@ Public Class SyncTests
         Return t.AddTicks(-(t.Ticks Mod TimeSpan.TicksPerSecond))
     End Function
 
-    Private Shared Function Logged() As String
-        Return Stored(Path.Combine(BaseDir, "ImExLog"), "ErrorLog.txt")
-    End Function
-
     Private Sub Tick(ByVal count2 As Integer, ByVal count As Integer)
         SetPrivateField(form, "m_intCount2", count2)
         SetPrivateField(form, "m_intCount", count)
