@@ -1,14 +1,10 @@
-Imports ImExStore.modMain
 Imports ImExStore.modProcess
 Imports ImExStore.modDataAccess
-Imports ImExStore.modFileAccess
 Imports System.Data.SqlClient
 Imports OfficeOpenXml
 Imports OfficeOpenXml.Style
 Imports System.IO
-Imports ImExStore.clsFuncIntegratedPOSDTO.clsFuncIntegratedPOSNewSearchDTO
 Imports System.ServiceModel
-Imports KasirRestokQuickClientServiceReference
 Imports System.ServiceModel.Description
 Imports System.Management
 

@@ -2,7 +2,6 @@ Imports System.Data.SqlClient
 Imports System.Data.OleDb
 Imports OfficeOpenXml
 Imports OfficeOpenXml.Table
-Imports OfficeOpenXml.FormulaParserManager
 Imports System.IO
 
 Partial Public Class frmImEx
