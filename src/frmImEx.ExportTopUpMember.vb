@@ -3,7 +3,7 @@ Partial Public Class frmImEx
 
     Public Function ExportDataTopUp(ByVal LastExport As DateTime, ByVal ScheduleExport As DateTime, ByVal strKodeFileExport As String, ByVal strTableName As String, ByVal strFldNoTrans As String, ByVal strNameProcess As String, ByVal i As Integer) As Boolean
         Dim strSQL As String = ""
-        Dim strNow As DateTime = Now
+        Dim dtNow As DateTime = Now
         Dim blnReturn As Boolean = False
         Dim intNoFile As Integer
         Dim appExcel As OfficeOpenXml.ExcelPackage
@@ -126,7 +126,7 @@ Partial Public Class frmImEx
                                 System.Threading.Thread.Sleep(500) '---biar kelihatan aja processnya untuk user
                                 Application.DoEvents()
                                 'update last export
-                                strSQL = " UPDATE I_TableName SET LastExport = " & pc_StrToSQL(Format(strNow, "yyyy-MM-dd HH:mm:ss")) & _
+                                strSQL = " UPDATE I_TableName SET LastExport = " & pc_StrToSQL(Format(dtNow, "yyyy-MM-dd HH:mm:ss")) & _
                                         " WHERE TableName =" & pc_StrToSQL(strTableName)
                                 da_ExecSQL(strSQL)
                                 ' True only when a file was written. Not being due, having no
@@ -154,13 +154,13 @@ Partial Public Class frmImEx
     ''' </summary>
     Public Function ExportDataMember(ByVal LastExport As Date, ByVal ScheduleExport As DateTime, ByVal strKodeFileExport As String, ByVal strTableName As String, ByVal strFldNoTrans As String, ByVal strNameProcess As String, ByVal i As Integer) As Boolean
         Dim strSQL As String = ""
-        Dim strNow As DateTime = Now
+        Dim dtNow As DateTime = Now
         Dim blnReturn As Boolean = False
         Dim appExcel As OfficeOpenXml.ExcelPackage
         Dim wsBook As OfficeOpenXml.ExcelWorksheet
         Dim ExcelWkBk As OfficeOpenXml.ExcelWorkbook
         Dim intCol, intRow As Integer
-        Dim strFileName, strTemp1 As String
+        Dim strFileName As String
         If (DateDiff(DateInterval.Minute, LastExport, m_dtTime) >= ScheduleExport.Hour * 60 + ScheduleExport.Minute) Then
 
             '-ambil tgl terakhir kali export
@@ -231,10 +231,9 @@ Partial Public Class frmImEx
                                 ' There is no number suffix, so earlier member files in the folder
                                 ' are replaced.
                                 strFileName = m_strFolderExport & strTemp & ".xls"
-                                strTemp1 = strTemp
                                 appExcel.SaveAs(New System.IO.FileInfo(strFileName))
 
-                                FinalizeExport(strTemp1, strFileName)
+                                FinalizeExport(strTemp, strFileName)
 
 
                                 lblLoading.Text = i + 1 & ". Process Export " & strNameProcess & " ....." & vbCrLf & _
@@ -242,7 +241,7 @@ Partial Public Class frmImEx
                                 System.Threading.Thread.Sleep(500) '---biar kelihatan aja processnya untuk user
                                 Application.DoEvents()
                                 'update last export
-                                strSQL = " UPDATE I_TableName SET LastExport = " & pc_StrToSQL(Format(strNow, "yyyy-MM-dd HH:mm:ss")) & _
+                                strSQL = " UPDATE I_TableName SET LastExport = " & pc_StrToSQL(Format(dtNow, "yyyy-MM-dd HH:mm:ss")) & _
                                         " WHERE TableName =" & pc_StrToSQL(strTableName)
                                 da_ExecSQL(strSQL)
                                 blnReturn = True

@@ -11,11 +11,9 @@ Partial Public Class frmImEx
         Call LoadData()
 
         Dim functionReturnValue As Boolean
-        Dim Col, Row As Integer
-        Dim oDs, oDsTemp As DataSet
+        Dim Row As Integer
+        Dim oDs As DataSet
         Dim strSQL As String = ""
-        Dim RowCount As Integer = 0
-        Dim intIncrement As Integer = 0
         Dim oCulture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
         Dim strTableName As String
         Dim strFldNoTrans As String
@@ -25,7 +23,6 @@ Partial Public Class frmImEx
         ' en-US is forced so dates and numbers in SQL literals and file names are formatted the
         ' same on every machine; the old culture is restored at the end.
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-US")
-        oDsTemp = New DataSet
         functionReturnValue = False
         Try
             ' Failures of the preparation procedures are ignored and the export goes on.
@@ -59,7 +56,7 @@ Partial Public Class frmImEx
 
                     PBLoading.Maximum = oDs.Tables(0).Rows.Count
                     PBLoading.Value = Row + 1
-                    lblLoading.Text = CStr(Row + 1) & ". Check Data " & strNamaFile & " ....."
+                    lblLoading.Text = Row + 1 & ". Check Data " & strNamaFile & " ....."
                     ' The UI runs on this thread, so DoEvents is needed for the label and bar to
                     ' repaint; each table costs at least one second.
                     Threading.Thread.Sleep(1000)
@@ -115,7 +112,6 @@ Partial Public Class frmImEx
         Call LoadData()
 
         Dim oCulture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
-        Dim strSQL As String
         Dim oDs As DataSet
 
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-US")
@@ -125,11 +121,11 @@ Partial Public Class frmImEx
             PBLoading.Minimum = 0
             PBLoading.Maximum = Directory.GetFiles(m_strFolderExport).Count
             lblLoading.Text = "Process Upload file "
-            Dim Pathlasupload As DateTime
+            Dim dtLastUpload As DateTime
 
             ' Taken before any upload, so LastUpload records the start of the run, even if some
             ' files failed.
-            Pathlasupload = Now
+            dtLastUpload = Now
 
             Threading.Thread.Sleep(2000)
             Application.DoEvents()
@@ -145,16 +141,16 @@ Partial Public Class frmImEx
 
                     ' get server response back.
                     If dFile.Length = System.Text.Encoding.ASCII.GetString(result) Then
-                        Dim FilenameToBeDeleted As String
+                        Dim ExportedFileNo As String
                         Dim FileNamePath As String
                         Dim SQl As String
 
                         ' ExportedFileNo is the file name without folder, ".xls" or ".7z"; for
                         ' "B01_X_PSH_7.7z" the rows with "B01_X_PSH_7" are stamped.
-                        FilenameToBeDeleted = Path.Replace(m_strFolderExport, "")
+                        ExportedFileNo = Path.Replace(m_strFolderExport, "")
                         FileNamePath = Path.Replace(m_strFolderExport, "")
 
-                        FilenameToBeDeleted = FilenameToBeDeleted.Replace(".xls", "").Replace(".7z", "")
+                        ExportedFileNo = ExportedFileNo.Replace(".xls", "").Replace(".7z", "")
 
                         Dim Splt As String()
                         Dim KodeFileExport As String
@@ -163,28 +159,28 @@ Partial Public Class frmImEx
                         Splt = FileNamePath.ToString.Trim.Split("_")
                         KodeFileExport = Splt(2)
                         If KodeFileExport = "PSH" Or KodeFileExport = "POS" Then
-                            SQl = "UPDATE S_POS SET UploadDateTime = " & modProcess.pc_StrToSQL(Now) & " WHERE ExportedFileNo = " & modProcess.pc_StrToSQL(FilenameToBeDeleted)
+                            SQl = "UPDATE S_POS SET UploadDateTime = " & modProcess.pc_StrToSQL(Now) & " WHERE ExportedFileNo = " & modProcess.pc_StrToSQL(ExportedFileNo)
                             modDataAccess.da_ExecSQL(SQl)
                         ElseIf KodeFileExport = "PSD" Or KodeFileExport = "POD" Then
-                            SQl = "UPDATE S_POSDetail SET UploadDateTime = " & modProcess.pc_StrToSQL(Now) & " WHERE ExportedFileNo = " & modProcess.pc_StrToSQL(FilenameToBeDeleted)
+                            SQl = "UPDATE S_POSDetail SET UploadDateTime = " & modProcess.pc_StrToSQL(Now) & " WHERE ExportedFileNo = " & modProcess.pc_StrToSQL(ExportedFileNo)
                             modDataAccess.da_ExecSQL(SQl)
                         ElseIf KodeFileExport = "PSB" Or KodeFileExport = "POB" Then
-                            SQl = "UPDATE S_POSBOM SET UploadDateTime = " & modProcess.pc_StrToSQL(Now) & " WHERE ExportedFileNo = " & modProcess.pc_StrToSQL(FilenameToBeDeleted)
+                            SQl = "UPDATE S_POSBOM SET UploadDateTime = " & modProcess.pc_StrToSQL(Now) & " WHERE ExportedFileNo = " & modProcess.pc_StrToSQL(ExportedFileNo)
                             modDataAccess.da_ExecSQL(SQl)
                         ElseIf KodeFileExport = "PSY" Or KodeFileExport = "POP" Then
-                            SQl = "UPDATE S_POSPaymentMethod SET UploadDateTime = " & modProcess.pc_StrToSQL(Now) & " WHERE ExportedFileNo = " & modProcess.pc_StrToSQL(FilenameToBeDeleted)
+                            SQl = "UPDATE S_POSPaymentMethod SET UploadDateTime = " & modProcess.pc_StrToSQL(Now) & " WHERE ExportedFileNo = " & modProcess.pc_StrToSQL(ExportedFileNo)
                             modDataAccess.da_ExecSQL(SQl)
                         ElseIf KodeFileExport = "PSP" Then
-                            SQl = "UPDATE S_POSPromo SET UploadDateTime = " & modProcess.pc_StrToSQL(Now) & " WHERE ExportedFileNo = " & modProcess.pc_StrToSQL(FilenameToBeDeleted)
+                            SQl = "UPDATE S_POSPromo SET UploadDateTime = " & modProcess.pc_StrToSQL(Now) & " WHERE ExportedFileNo = " & modProcess.pc_StrToSQL(ExportedFileNo)
                             modDataAccess.da_ExecSQL(SQl)
                         ElseIf KodeFileExport = "PSO" Then
-                            SQl = "UPDATE S_POSPromoDetail SET UploadDateTime = " & modProcess.pc_StrToSQL(Now) & " WHERE ExportedFileNo = " & modProcess.pc_StrToSQL(FilenameToBeDeleted)
+                            SQl = "UPDATE S_POSPromoDetail SET UploadDateTime = " & modProcess.pc_StrToSQL(Now) & " WHERE ExportedFileNo = " & modProcess.pc_StrToSQL(ExportedFileNo)
                             modDataAccess.da_ExecSQL(SQl)
                         ElseIf KodeFileExport <> "MBR" And KodeFileExport <> "VCR" Then
                             SQl = "SELECT * FROM I_TableName WHERE KodeFileExport = " & modProcess.pc_StrToSQL(KodeFileExport)
                             oDs = modDataAccess.da_GetDS(SQl)
                             If oDs.Tables(0).Rows.Count > 0 Then
-                                SQl = "UPDATE " & oDs.Tables(0).Rows(0).Item("TableName") & " SET UploadDateTime = " & modProcess.pc_StrToSQL(Now) & " WHERE ExportedFileNo = " & modProcess.pc_StrToSQL(FilenameToBeDeleted)
+                                SQl = "UPDATE " & oDs.Tables(0).Rows(0).Item("TableName") & " SET UploadDateTime = " & modProcess.pc_StrToSQL(Now) & " WHERE ExportedFileNo = " & modProcess.pc_StrToSQL(ExportedFileNo)
                                 modDataAccess.da_ExecSQL(SQl)
                             End If
                         End If
@@ -199,7 +195,7 @@ Partial Public Class frmImEx
                 End Try
             Next
 
-            My.Settings.LastUpload = Format(Pathlasupload, "yyyy-MM-dd HH:mm:ss")
+            My.Settings.LastUpload = Format(dtLastUpload, "yyyy-MM-dd HH:mm:ss")
             My.Settings.Save()
         Catch ex As Exception
 
@@ -221,15 +217,12 @@ Partial Public Class frmImEx
         Call LoadData()
 
         Dim oCulture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
-        Dim strfileMaster, strfileSelectedBranch As String
         Dim Path As String = ""
-        Dim strSQL As String
         Dim oDsHO As DataSet
 
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-US")
 
         Dim sr As StreamReader
-        Dim strUrutan As String = ""
         Dim blnPasti As Boolean = False
         Dim blnDownload As Boolean = False
         Dim blnDownloadGeneral As Boolean = False
@@ -400,9 +393,7 @@ Partial Public Class frmImEx
 
     Public Function ImportDataPODetail(ByVal FileName As String) As Boolean
         Dim IntCol As Integer = 1
-        Dim IntRow As Integer
         Dim intRowMax As Integer = 2
-        Dim intCount As Double
         Dim strKolomInsert As String = ""
         Dim strKolomSelect As String = ""
         Dim intCounter As Double = 0

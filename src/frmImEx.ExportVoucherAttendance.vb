@@ -50,11 +50,11 @@ Partial Public Class frmImEx
                     ' Nothing is exported unless some row changed after LastExport.
                     If LastExport < objRsLastUpdate.Tables(0).Rows(0).Item("LastChange") Then
 
-                        Dim xlWorkBook As ExcelPackage
+                        Dim xlPackage As ExcelPackage
                         Try
 
                             Dim xlWorkSheet As ExcelWorksheet
-                            Dim xlWorkBooks As ExcelWorkbook
+                            Dim xlWorkbook As ExcelWorkbook
                             Dim strFileName As String
                             Dim strFileNo As String
                             Dim dtTable As DataTable
@@ -68,18 +68,18 @@ Partial Public Class frmImEx
                             If objRs.Tables(0).Rows.Count > 0 Then
 
                                 ' i is zero-based, so the screen shows the step as i + 1.
-                                lblLoading.Text = CInt(i + 1) & ". Process Export " & strNameProcess & " ....."
+                                lblLoading.Text = i + 1 & ". Process Export " & strNameProcess & " ....."
 
-                                xlWorkBook = New ExcelPackage()
+                                xlPackage = New ExcelPackage()
 
-                                xlWorkBooks = xlWorkBook.Workbook
+                                xlWorkbook = xlPackage.Workbook
 
                                 ' A new package has no sheets, so the Add branch is the one taken
                                 ' here.
-                                If xlWorkBooks.Worksheets.Count > 0 Then
-                                    xlWorkSheet = xlWorkBooks.Worksheets(1)
+                                If xlWorkbook.Worksheets.Count > 0 Then
+                                    xlWorkSheet = xlWorkbook.Worksheets(1)
                                 Else
-                                    xlWorkSheet = xlWorkBooks.Worksheets.Add(strTableName)
+                                    xlWorkSheet = xlWorkbook.Worksheets.Add(strTableName)
                                 End If
 
 
@@ -123,13 +123,13 @@ Partial Public Class frmImEx
                                 ' the previous file.
                                 strFileName = m_strFolderExport & "ST_" & m_strBranchID & "_" & strKodeFileExport & ".xls"
                                 strFileNo = "ST_" & m_strBranchID & "_" & strKodeFileExport
-                                xlWorkBook.SaveAs(New FileInfo(strFileName))
+                                xlPackage.SaveAs(New FileInfo(strFileName))
 
                                 'call proc finalize
                                 FinalizeExport(strFileNo, strFileName)
 
 
-                                lblLoading.Text = CInt(i + 1) & ". Process Export " & strNameProcess & " .....ok" & vbNewLine & _
+                                lblLoading.Text = i + 1 & ". Process Export " & strNameProcess & " .....ok" & vbNewLine & _
                                                   "Create excel file : " & strFileNo
                                 ' The pause and DoEvents let the label repaint while the export
                                 ' holds the UI thread.
@@ -153,7 +153,7 @@ Partial Public Class frmImEx
                         Catch ex As Exception
                             modLog.ErrLog(ex.Message, "ExportDataVoucher")
                         Finally
-                            If xlWorkBook IsNot Nothing Then xlWorkBook.Dispose()
+                            If xlPackage IsNot Nothing Then xlPackage.Dispose()
                         End Try
 
                     End If
@@ -196,11 +196,11 @@ Partial Public Class frmImEx
 
                     If LastExport < objRsLastUpdate.Tables(0).Rows(0).Item("LastChange") Then
 
-                        Dim xlWorkBook As ExcelPackage
+                        Dim xlPackage As ExcelPackage
                         Try
 
                             Dim xlWorkSheet As ExcelWorksheet
-                            Dim xlWorkBooks As ExcelWorkbook
+                            Dim xlWorkbook As ExcelWorkbook
                             Dim strFileName As String
                             Dim strFileNo As String
                             Dim dtTable As DataTable
@@ -228,16 +228,16 @@ Partial Public Class frmImEx
 
                             If objRs.Tables(0).Rows.Count > 0 Then
 
-                                lblLoading.Text = CInt(i + 1) & ". Process Export " & strNameProcess & " ....."
+                                lblLoading.Text = i + 1 & ". Process Export " & strNameProcess & " ....."
 
-                                xlWorkBook = New ExcelPackage()
+                                xlPackage = New ExcelPackage()
 
-                                xlWorkBooks = xlWorkBook.Workbook
+                                xlWorkbook = xlPackage.Workbook
 
-                                If xlWorkBooks.Worksheets.Count > 0 Then
-                                    xlWorkSheet = xlWorkBooks.Worksheets(1)
+                                If xlWorkbook.Worksheets.Count > 0 Then
+                                    xlWorkSheet = xlWorkbook.Worksheets(1)
                                 Else
-                                    xlWorkSheet = xlWorkBooks.Worksheets.Add(strTableName)
+                                    xlWorkSheet = xlWorkbook.Worksheets.Add(strTableName)
                                 End If
 
 
@@ -285,7 +285,7 @@ Partial Public Class frmImEx
                                 strFileName = m_strFolderExport & "ST_" & m_strBranchID & "_" & strKodeFileExport & "_" & Microsoft.VisualBasic.Left("0000000000", 10 - Len(exportedFileNo.ToString())) & Trim(exportedFileNo & "") & ".xls"
                                 strFileNo = "ST_" & m_strBranchID & "_" & strKodeFileExport & "_" & Microsoft.VisualBasic.Left("0000000000", 10 - Len(exportedFileNo.ToString())) & Trim(exportedFileNo & "")
 
-                                xlWorkBook.SaveAs(New FileInfo(strFileName))
+                                xlPackage.SaveAs(New FileInfo(strFileName))
 
                                 'call proc finalize
                                 FinalizeExport(strFileNo, strFileName)
@@ -308,7 +308,7 @@ Partial Public Class frmImEx
                                 Next
 
 
-                                lblLoading.Text = CInt(i + 1) & ". Process Export " & strNameProcess & " .....ok" & vbNewLine & _
+                                lblLoading.Text = i + 1 & ". Process Export " & strNameProcess & " .....ok" & vbNewLine & _
                                                   "Create excel file : " & strFileNo
                                 Threading.Thread.Sleep(500)
                                 Application.DoEvents()
@@ -326,7 +326,7 @@ Partial Public Class frmImEx
                         Catch ex As Exception
                             modLog.ErrLog(ex.Message, "ExportDataAttendance")
                         Finally
-                            If xlWorkBook IsNot Nothing Then xlWorkBook.Dispose()
+                            If xlPackage IsNot Nothing Then xlPackage.Dispose()
                         End Try
 
                     End If

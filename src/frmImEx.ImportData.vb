@@ -456,7 +456,7 @@ Partial Public Class frmImEx
                         ' ImportData updates the progress bar and label directly, so it runs on
                         ' the form's thread.
                         PBLoading.Value = n + 1
-                        lblLoading.Text = CStr(n + 1) & ". Import Data " & dt_FileExport.Rows(n)("Name") & " ....." & vbCrLf & "File : " & dt_FileExport.Rows(n)("FileName")
+                        lblLoading.Text = n + 1 & ". Import Data " & dt_FileExport.Rows(n)("Name") & " ....." & vbCrLf & "File : " & dt_FileExport.Rows(n)("FileName")
                         ' The Sleep blocks the form for one second per file.
                         System.Threading.Thread.Sleep(1000)
 

@@ -9,41 +9,41 @@ Partial Public Class frmImEx
 
     Public Function ImportDataTransfer(FileName As String, DBTableName As String, DBFldNoTrans As String) As Boolean
         Dim ColNo As Integer = 1
-        Dim nRow As Double
+        Dim nColumns As Double
         Dim RowNo As Integer = 2
-        Dim fName As String = ""
-        Dim sSetValue As String = ""
-        Dim sReceiveBy As String = ""
-        nRow = 0.0
+        Dim strInsertFields As String = ""
+        Dim strSelectFields As String = ""
+        Dim strUpdateFields As String = ""
+        nColumns = 0.0
         Dim strSQL As String = ""
         Dim strSQL_Values As String = ""
         Dim blnOK As Boolean = False
-        Dim m_blnTrrImport As Boolean
-        m_blnTrrImport = FileName.Contains("_TRR_")
+        Dim blnTrrImport As Boolean
+        blnTrrImport = FileName.Contains("_TRR_")
         Try
             Using pxlPackage As New ExcelPackage(New System.IO.FileInfo(m_strFolderImport & Trim(FileName)))
             If Not IsNothing(pxlPackage) Then
                 Dim wkBook As ExcelWorkbook = pxlPackage.Workbook
                 Dim wkSheet As ExcelWorksheet = wkBook.Worksheets(1)
                 While Trim(wkSheet.Cells(1, ColNo).Value) <> ""
-                    fName = fName & IIf(fName = "", " ", ", ") & QuoteSqlName(Trim(wkSheet.Cells(1, ColNo).Value))
-                    sSetValue = sSetValue & IIf(sSetValue = "", " a.", ", a.") & QuoteSqlName(Trim(wkSheet.Cells(1, ColNo).Value))
+                    strInsertFields = strInsertFields & IIf(strInsertFields = "", " ", ", ") & QuoteSqlName(Trim(wkSheet.Cells(1, ColNo).Value))
+                    strSelectFields = strSelectFields & IIf(strSelectFields = "", " a.", ", a.") & QuoteSqlName(Trim(wkSheet.Cells(1, ColNo).Value))
                     If Trim(wkSheet.Cells(1, ColNo).Value) <> DBFldNoTrans And _
-                         (Trim(wkSheet.Cells(1, ColNo).Value) <> "TransTerimaDate" Or m_blnTrrImport) And _
+                         (Trim(wkSheet.Cells(1, ColNo).Value) <> "TransTerimaDate" Or blnTrrImport) And _
                          Trim(wkSheet.Cells(1, ColNo).Value) <> "ReceiveBy" Then
-                        sReceiveBy = sReceiveBy & IIf(sReceiveBy = "", " ", ", ") & QuoteSqlName(Trim(wkSheet.Cells(1, ColNo).Value)) & "=b." & QuoteSqlName(Trim(wkSheet.Cells(1, ColNo).Value))
+                        strUpdateFields = strUpdateFields & IIf(strUpdateFields = "", " ", ", ") & QuoteSqlName(Trim(wkSheet.Cells(1, ColNo).Value)) & "=b." & QuoteSqlName(Trim(wkSheet.Cells(1, ColNo).Value))
                     End If
                     ColNo += 1
-                    nRow = nRow + 1
+                    nColumns = nColumns + 1
                 End While
 
-                strSQL = "INSERT INTO " & DBTableName & " (" & fName & ")  SELECT " & sSetValue & " FROM ("
+                strSQL = "INSERT INTO " & DBTableName & " (" & strInsertFields & ")  SELECT " & strSelectFields & " FROM ("
                 ColNo = 1
                 While Trim(wkSheet.Cells(RowNo, 1).Value) <> ""
                     If RowNo > 2 Then strSQL_Values = strSQL_Values & " UNION ALL " & vbCrLf
                     strSQL_Values = strSQL_Values & " SELECT "
-                    For i As Integer = 1 To nRow
-                        strSQL_Values = strSQL_Values & IIf(Trim(wkSheet.Cells(RowNo, i).Value) = "NULL", "NULL", pc_StrToSQL(Trim(wkSheet.Cells(RowNo, i).Value))) & " AS " & QuoteSqlName(Trim(wkSheet.Cells(1, i).Value)) & IIf(i = nRow, "", ", ")
+                    For i As Integer = 1 To nColumns
+                        strSQL_Values = strSQL_Values & IIf(Trim(wkSheet.Cells(RowNo, i).Value) = "NULL", "NULL", pc_StrToSQL(Trim(wkSheet.Cells(RowNo, i).Value))) & " AS " & QuoteSqlName(Trim(wkSheet.Cells(1, i).Value)) & IIf(i = nColumns, "", ", ")
                     Next i
                     RowNo = RowNo + 1
                 End While
@@ -53,7 +53,7 @@ Partial Public Class frmImEx
 
                 blnOK = da_ExecSQL(strSQL)
                 If blnOK Then
-                    strSQL = "UPDATE " & DBTableName & " SET " & sReceiveBy & _
+                    strSQL = "UPDATE " & DBTableName & " SET " & strUpdateFields & _
                         " FROM " & DBTableName & " a LEFT JOIN (SELECT a.* FROM (" & _
                         strSQL_Values & " WHERE COALESCE(b." & _
                          DBFldNoTrans & ",'') <> '') b ON a." & _
@@ -73,12 +73,12 @@ Partial Public Class frmImEx
 
     Public Function ImportDataTransferDetail(FileName As String, DBTableName As String, DBFldNoTrans As String) As Boolean
         Dim ColNo As Integer = 1
-        Dim nRow As Double
+        Dim nColumns As Double
         Dim RowNo As Integer = 2
-        Dim fName As String = ""
-        Dim sSetValue As String = ""
-        Dim sReceiveBy As String = ""
-        nRow = 0.0
+        Dim strInsertFields As String = ""
+        Dim strSelectFields As String = ""
+        Dim strUpdateFields As String = ""
+        nColumns = 0.0
         Dim strSQL As String = ""
         Dim strSQL_Values As String = ""
         Dim blnOK As Boolean = False
@@ -88,29 +88,29 @@ Partial Public Class frmImEx
                 Dim wkBook As ExcelWorkbook = pxlPackage.Workbook
                 Dim wkSheet As ExcelWorksheet = wkBook.Worksheets(1)
                 While Trim(wkSheet.Cells(1, ColNo).Value) <> ""
-                    fName = fName & IIf(fName = "", " ", ", ") & QuoteSqlName(Trim(wkSheet.Cells(1, ColNo).Value))
-                    sSetValue = sSetValue & IIf(sSetValue = "", " a.", ", a.") & QuoteSqlName(Trim(wkSheet.Cells(1, ColNo).Value))
+                    strInsertFields = strInsertFields & IIf(strInsertFields = "", " ", ", ") & QuoteSqlName(Trim(wkSheet.Cells(1, ColNo).Value))
+                    strSelectFields = strSelectFields & IIf(strSelectFields = "", " a.", ", a.") & QuoteSqlName(Trim(wkSheet.Cells(1, ColNo).Value))
                     If Trim(wkSheet.Cells(1, ColNo).Value) <> DBFldNoTrans Then
-                        sReceiveBy = sReceiveBy & IIf(sReceiveBy = "", " ", ", ") & QuoteSqlName(Trim(wkSheet.Cells(1, ColNo).Value)) & "=b." & QuoteSqlName(Trim(wkSheet.Cells(1, ColNo).Value))
+                        strUpdateFields = strUpdateFields & IIf(strUpdateFields = "", " ", ", ") & QuoteSqlName(Trim(wkSheet.Cells(1, ColNo).Value)) & "=b." & QuoteSqlName(Trim(wkSheet.Cells(1, ColNo).Value))
                     End If
                     ColNo += 1
-                    nRow = nRow + 1
+                    nColumns = nColumns + 1
                 End While
 
                 While Trim(wkSheet.Cells(RowNo, 1).Value) <> ""
                     If RowNo > 2 Then strSQL_Values = strSQL_Values & " UNION ALL " & vbCrLf
                     strSQL_Values = strSQL_Values & " SELECT "
-                    For i As Integer = 1 To nRow
-                        strSQL_Values = strSQL_Values & IIf(Trim(wkSheet.Cells(RowNo, i).Value) = "NULL", "NULL", pc_StrToSQL(Trim(wkSheet.Cells(RowNo, i).Value))) & " AS " & QuoteSqlName(Trim(wkSheet.Cells(1, i).Value)) & IIf(i = nRow, "", ", ")
+                    For i As Integer = 1 To nColumns
+                        strSQL_Values = strSQL_Values & IIf(Trim(wkSheet.Cells(RowNo, i).Value) = "NULL", "NULL", pc_StrToSQL(Trim(wkSheet.Cells(RowNo, i).Value))) & " AS " & QuoteSqlName(Trim(wkSheet.Cells(1, i).Value)) & IIf(i = nColumns, "", ", ")
                     Next i
                     RowNo = RowNo + 1
                 End While
 
-                strSQL = "INSERT INTO " & DBTableName & " (" & fName & ")  SELECT " & sSetValue & " FROM ( " & strSQL_Values & " ) a LEFT JOIN " & DBTableName & " b ON a.TransNo = b.TransNo AND a.ItemId = b.ItemId " & _
+                strSQL = "INSERT INTO " & DBTableName & " (" & strInsertFields & ")  SELECT " & strSelectFields & " FROM ( " & strSQL_Values & " ) a LEFT JOIN " & DBTableName & " b ON a.TransNo = b.TransNo AND a.ItemId = b.ItemId " & _
                     " WHERE COALESCE(b." & DBFldNoTrans & ",'') = ''"
                 blnOK = da_ExecSQL(strSQL)
                 If blnOK Then
-                    strSQL = "UPDATE " & DBTableName & " SET " & sReceiveBy & _
+                    strSQL = "UPDATE " & DBTableName & " SET " & strUpdateFields & _
                         " FROM " & DBTableName & " a JOIN ( " & strSQL_Values & " ) b ON a.TransNo = b.TransNo AND a.ItemId = b.ItemId "
                     blnOK = da_ExecSQL(strSQL)
                 End If

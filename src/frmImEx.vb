@@ -306,14 +306,14 @@ Partial Public Class frmImEx
 
             Me.Text = Me.Text & " Ver " & imexVersion
 
-            Dim server As String, database As String, user As String, pasw As String, secure As Integer
-            server = "" : database = "" : user = "" : pasw = ""
+            Dim server As String, user As String, pasw As String, database As String, secure As Integer
+            server = "" : user = "" : pasw = "" : database = ""
             ' Without a usable connection file or a working connection, the program ends here.
-            If Not da_CheckConnFile(server, database, user, pasw, secure) Then
+            If Not da_CheckConnFile(server, user, pasw, database, secure) Then
                 MsgBox("File Connection Not Found" & Chr(13) & "Please Check Your Bright POS Connection File", vbCritical, "Set Connection")
                 End
             Else
-                Dim strConnectionNew As String = da_GetConnString(server, database, user, pasw, secure)
+                Dim strConnectionNew As String = da_GetConnString(server, user, pasw, database, secure)
                 If Not da_TestConnection(strConnectionNew, True) Then
                     MsgBox("Invalid Connection" & Chr(13) & "Please Check Your Bright POS Connection File", vbCritical, "Set Connection")
                     End

@@ -269,7 +269,7 @@ Module modDataAccess
 
 
     Public Sub ERRORLOG(ByVal pi_msg As String)
-        Dim strDirecotry As String = System.AppDomain.CurrentDomain.BaseDirectory
+        Dim strDirectory As String = System.AppDomain.CurrentDomain.BaseDirectory
         Dim strLogPath As String
         Dim strLogName As String = "ErrorLog.txt"
         Dim strLogFolder As String = "ImExLog"
@@ -277,8 +277,8 @@ Module modDataAccess
         Dim objFS As System.IO.StreamWriter
         Dim dtWorkingDate As Date
 
-        strLogPath = strDirecotry & "\" & strLogFolder & "\" & strLogName
-        strLogFullPath = strDirecotry & "\" & strLogFolder
+        strLogPath = strDirectory & "\" & strLogFolder & "\" & strLogName
+        strLogFullPath = strDirectory & "\" & strLogFolder
         dtWorkingDate = Date.Now
 
         Try

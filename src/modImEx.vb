@@ -961,7 +961,7 @@ Module modImEx
             pbar.Value = 1
             dt1 = imex_SelectHeader(branchId, New ServiceImEx.T_GR, "T_GR")
             If dt1.Rows.Count > 0 Then
-                Dim gr As New ServiceImEx.GRList
+                Dim list As New ServiceImEx.GRList
                 Dim data As ServiceImEx.GRData()
                 Dim row As ServiceImEx.GRData
                 data = New ServiceImEx.GRData(dt1.Rows.Count - 1) {}
@@ -976,9 +976,9 @@ Module modImEx
                     row.details = arr
                     data(i) = row
                 Next
-                gr.gr = data
+                list.gr = data
                 If IsNothing(up) Then up = New ServiceImEx.ServiceImExSoapClient
-                Dim sts As ServiceImEx.ImExStatus = up.putGR(token, gr)
+                Dim sts As ServiceImEx.ImExStatus = up.putGR(token, list)
                 imex_UpdateExport(sts, "T_GR", "GRNo")
                 imex_UpdateExport(sts, "T_GRDetail", "GRNo")
                 updateLastExport()
@@ -990,7 +990,7 @@ Module modImEx
             pbar.Value = 2
             dt1 = imex_SelectHeader(branchId, New ServiceImEx.T_PurchaseReturn, "T_PurchaseReturn")
             If dt1.Rows.Count > 0 Then
-                Dim gr As New ServiceImEx.PRetList
+                Dim list As New ServiceImEx.PRetList
                 Dim data As ServiceImEx.PRetData()
                 Dim row As ServiceImEx.PRetData
                 data = New ServiceImEx.PRetData(dt1.Rows.Count - 1) {}
@@ -1005,9 +1005,9 @@ Module modImEx
                     row.details = arr
                     data(i) = row
                 Next
-                gr.pret = data
+                list.pret = data
                 If IsNothing(up) Then up = New ServiceImEx.ServiceImExSoapClient
-                Dim sts As ServiceImEx.ImExStatus = up.putPRet(token, gr)
+                Dim sts As ServiceImEx.ImExStatus = up.putPRet(token, list)
                 imex_UpdateExport(sts, "T_PurchaseReturn", "PRetNo")
                 imex_UpdateExport(sts, "T_PurchaseReturnDetail", "PRetNo")
                 updateLastExport()
@@ -1019,7 +1019,7 @@ Module modImEx
             pbar.Value = 3
             dt1 = imex_SelectHeader(branchId, New ServiceImEx.T_DO, "T_DO")
             If dt1.Rows.Count > 0 Then
-                Dim gr As New ServiceImEx.DOList
+                Dim list As New ServiceImEx.DOList
                 Dim data As ServiceImEx.DOData()
                 Dim row As ServiceImEx.DOData
                 data = New ServiceImEx.DOData(dt1.Rows.Count - 1) {}
@@ -1034,9 +1034,9 @@ Module modImEx
                     row.details = arr
                     data(i) = row
                 Next
-                gr.deliveryOrder = data
+                list.deliveryOrder = data
                 If IsNothing(up) Then up = New ServiceImEx.ServiceImExSoapClient
-                Dim sts As ServiceImEx.ImExStatus = up.putDO(token, gr)
+                Dim sts As ServiceImEx.ImExStatus = up.putDO(token, list)
                 imex_UpdateExport(sts, "T_DO", "DONo")
                 imex_UpdateExport(sts, "T_DODetail", "DONo")
                 updateLastExport()
@@ -1048,7 +1048,7 @@ Module modImEx
             pbar.Value = 4
             dt1 = imex_SelectHeader(branchId, New ServiceImEx.T_SalesReturn, "T_SalesReturn")
             If dt1.Rows.Count > 0 Then
-                Dim gr As New ServiceImEx.SRetList
+                Dim list As New ServiceImEx.SRetList
                 Dim data As ServiceImEx.SRetData()
                 Dim row As ServiceImEx.SRetData
                 data = New ServiceImEx.SRetData(dt1.Rows.Count - 1) {}
@@ -1063,9 +1063,9 @@ Module modImEx
                     row.details = arr
                     data(i) = row
                 Next
-                gr.sret = data
+                list.sret = data
                 If IsNothing(up) Then up = New ServiceImEx.ServiceImExSoapClient
-                Dim sts As ServiceImEx.ImExStatus = up.putSRet(token, gr)
+                Dim sts As ServiceImEx.ImExStatus = up.putSRet(token, list)
                 imex_UpdateExport(sts, "T_SalesReturn", "SRetNo")
                 imex_UpdateExport(sts, "T_SalesReturnDetail", "SRetNo")
                 updateLastExport()
@@ -1077,7 +1077,7 @@ Module modImEx
             pbar.Value = 5
             dt1 = imex_SelectHeader(branchId, New ServiceImEx.T_PermintaanBarang, "T_PermintaanBarang", "FromBranchId")
             If dt1.Rows.Count > 0 Then
-                Dim gr As New ServiceImEx.PBList
+                Dim list As New ServiceImEx.PBList
                 Dim data As ServiceImEx.PBData()
                 Dim row As ServiceImEx.PBData
                 data = New ServiceImEx.PBData(dt1.Rows.Count - 1) {}
@@ -1092,9 +1092,9 @@ Module modImEx
                     row.details = arr
                     data(i) = row
                 Next
-                gr.pb = data
+                list.pb = data
                 If IsNothing(up) Then up = New ServiceImEx.ServiceImExSoapClient
-                Dim sts As ServiceImEx.ImExStatus = up.putPB(token, gr)
+                Dim sts As ServiceImEx.ImExStatus = up.putPB(token, list)
                 imex_UpdateExport(sts, "T_PermintaanBarang", "PBNo")
                 imex_UpdateExport(sts, "T_PermintaanBarangDetail", "PBNo")
                 updateLastExport()
@@ -1106,7 +1106,7 @@ Module modImEx
             pbar.Value = 6
             dt1 = imex_SelectHeader(branchId, New ServiceImEx.T_Production, "T_Production", "BranchId")
             If dt1.Rows.Count > 0 Then
-                Dim gr As New ServiceImEx.ProductionList
+                Dim list As New ServiceImEx.ProductionList
                 Dim data As ServiceImEx.ProductionData()
                 Dim row As ServiceImEx.ProductionData
                 data = New ServiceImEx.ProductionData(dt1.Rows.Count - 1) {}
@@ -1121,9 +1121,9 @@ Module modImEx
                     row.details = arr
                     data(i) = row
                 Next
-                gr.production = data
+                list.production = data
                 If IsNothing(up) Then up = New ServiceImEx.ServiceImExSoapClient
-                Dim sts As ServiceImEx.ImExStatus = up.putProduction(token, gr)
+                Dim sts As ServiceImEx.ImExStatus = up.putProduction(token, list)
                 imex_UpdateExport(sts, "T_Production", "ProductionNo")
                 imex_UpdateExport(sts, "T_ProductionDetail", "ProductionNo")
                 updateLastExport()
@@ -1135,7 +1135,7 @@ Module modImEx
             pbar.Value = 7
             dt1 = imex_SelectHeader(branchId, New ServiceImEx.T_Transfer, "T_Transfer", "BranchIdKirim")
             If dt1.Rows.Count > 0 Then
-                Dim gr As New ServiceImEx.TransferList
+                Dim list As New ServiceImEx.TransferList
                 Dim data As ServiceImEx.TransferData()
                 Dim row As ServiceImEx.TransferData
                 data = New ServiceImEx.TransferData(dt1.Rows.Count - 1) {}
@@ -1150,9 +1150,9 @@ Module modImEx
                     row.details = arr
                     data(i) = row
                 Next
-                gr.transfer = data
+                list.transfer = data
                 If IsNothing(up) Then up = New ServiceImEx.ServiceImExSoapClient
-                Dim sts As ServiceImEx.ImExStatus = up.putTransfer(token, gr)
+                Dim sts As ServiceImEx.ImExStatus = up.putTransfer(token, list)
                 imex_UpdateExport(sts, "T_Transfer", "TransNo")
                 imex_UpdateExport(sts, "T_TransferDetail", "TransNo")
                 updateLastExport()
@@ -1164,7 +1164,7 @@ Module modImEx
             pbar.Value = 8
             dt1 = imex_SelectHeader(branchId, New ServiceImEx.T_Transfer, "T_Transfer", "BranchIdTerima", "ExportedRcvFileNo", " AND TransTerimaDate IS NOT NULL ")
             If dt1.Rows.Count > 0 Then
-                Dim gr As New ServiceImEx.ReceiveList
+                Dim list As New ServiceImEx.ReceiveList
                 Dim data As ServiceImEx.T_Transfer()
                 Dim row As ServiceImEx.T_Transfer
                 data = New ServiceImEx.T_Transfer(dt1.Rows.Count - 1) {}
@@ -1172,9 +1172,9 @@ Module modImEx
                     row = imex_FillData(New ServiceImEx.T_Transfer, dt1.Rows(i))
                     data(i) = row
                 Next
-                gr.receive = data
+                list.receive = data
                 If IsNothing(up) Then up = New ServiceImEx.ServiceImExSoapClient
-                Dim sts As ServiceImEx.ImExStatus = up.putReceive(token, gr)
+                Dim sts As ServiceImEx.ImExStatus = up.putReceive(token, list)
                 imex_UpdateExport(sts, "T_Transfer", "TransNo", "BranchID", "ExportedRcvFileNo")
                 updateLastExport()
             End If
@@ -1185,7 +1185,7 @@ Module modImEx
             pbar.Value = 9
             dt1 = imex_SelectHeader(branchId, New ServiceImEx.T_SO, "T_SO", "BranchId", "ExportedFileNo", , , , branchId)
             If dt1.Rows.Count > 0 Then
-                Dim gr As New ServiceImEx.SOList
+                Dim list As New ServiceImEx.SOList
                 Dim data As ServiceImEx.SOData()
                 Dim row As ServiceImEx.SOData
                 data = New ServiceImEx.SOData(dt1.Rows.Count - 1) {}
@@ -1200,9 +1200,9 @@ Module modImEx
                     row.details = arr
                     data(i) = row
                 Next
-                gr.so = data
+                list.so = data
                 If IsNothing(up) Then up = New ServiceImEx.ServiceImExSoapClient
-                Dim sts As ServiceImEx.ImExStatus = up.putSO(token, gr)
+                Dim sts As ServiceImEx.ImExStatus = up.putSO(token, list)
                 imex_UpdateExport(sts, "T_SO", "SONo")
                 imex_UpdateExport(sts, "T_SODetail", "SONo")
                 updateLastExport()
@@ -1214,7 +1214,7 @@ Module modImEx
             pbar.Value = 10
             dt1 = imex_SelectHeader(branchId, New ServiceImEx.T_OwnUse, "T_OwnUse")
             If dt1.Rows.Count > 0 Then
-                Dim gr As New ServiceImEx.OwnUseList
+                Dim list As New ServiceImEx.OwnUseList
                 Dim data As ServiceImEx.OwnUseData()
                 Dim row As ServiceImEx.OwnUseData
                 data = New ServiceImEx.OwnUseData(dt1.Rows.Count - 1) {}
@@ -1229,9 +1229,9 @@ Module modImEx
                     row.details = arr
                     data(i) = row
                 Next
-                gr.ownUse = data
+                list.ownUse = data
                 If IsNothing(up) Then up = New ServiceImEx.ServiceImExSoapClient
-                Dim sts As ServiceImEx.ImExStatus = up.putOwnUse(token, gr)
+                Dim sts As ServiceImEx.ImExStatus = up.putOwnUse(token, list)
                 imex_UpdateExport(sts, "T_OwnUse", "OwnUseNo")
                 imex_UpdateExport(sts, "T_OwnUseDetail", "OwnUseNo")
                 updateLastExport()
@@ -1243,7 +1243,7 @@ Module modImEx
             pbar.Value = 11
             dt1 = imex_SelectHeader(branchId, New ServiceImEx.T_Reconcile, "T_Reconcile")
             If dt1.Rows.Count > 0 Then
-                Dim gr As New ServiceImEx.ReconcileList
+                Dim list As New ServiceImEx.ReconcileList
                 Dim data As ServiceImEx.ReconcileData()
                 Dim row As ServiceImEx.ReconcileData
                 data = New ServiceImEx.ReconcileData(dt1.Rows.Count - 1) {}
@@ -1258,9 +1258,9 @@ Module modImEx
                     row.details = arr
                     data(i) = row
                 Next
-                gr.reconcile = data
+                list.reconcile = data
                 If IsNothing(up) Then up = New ServiceImEx.ServiceImExSoapClient
-                Dim sts As ServiceImEx.ImExStatus = up.putReconcile(token, gr)
+                Dim sts As ServiceImEx.ImExStatus = up.putReconcile(token, list)
                 imex_UpdateExport(sts, "T_Reconcile", "ReconcileNo")
                 imex_UpdateExport(sts, "T_ReconcileDetail", "ReconcileNo")
                 updateLastExport()
@@ -1272,7 +1272,7 @@ Module modImEx
             pbar.Value = 12
             dt1 = imex_SelectHeader(branchId, New ServiceImEx.T_Waste, "T_Waste")
             If dt1.Rows.Count > 0 Then
-                Dim gr As New ServiceImEx.WasteList
+                Dim list As New ServiceImEx.WasteList
                 Dim data As ServiceImEx.WasteData()
                 Dim row As ServiceImEx.WasteData
                 data = New ServiceImEx.WasteData(dt1.Rows.Count - 1) {}
@@ -1287,9 +1287,9 @@ Module modImEx
                     row.details = arr
                     data(i) = row
                 Next
-                gr.waste = data
+                list.waste = data
                 If IsNothing(up) Then up = New ServiceImEx.ServiceImExSoapClient
-                Dim sts As ServiceImEx.ImExStatus = up.putWaste(token, gr)
+                Dim sts As ServiceImEx.ImExStatus = up.putWaste(token, list)
                 imex_UpdateExport(sts, "T_Waste", "WasteNo")
                 imex_UpdateExport(sts, "T_WasteDetail", "WasteNo")
                 updateLastExport()
@@ -1301,7 +1301,7 @@ Module modImEx
             pbar.Value = 13
             dt1 = imex_SelectHeader(branchId, New ServiceImEx.S_BPP, "S_BPP", , , , "")
             If dt1.Rows.Count > 0 Then
-                Dim gr As New ServiceImEx.BPPList
+                Dim list As New ServiceImEx.BPPList
                 Dim data As ServiceImEx.BPPData()
                 Dim row As ServiceImEx.BPPData
                 data = New ServiceImEx.BPPData(dt1.Rows.Count - 1) {}
@@ -1324,9 +1324,9 @@ Module modImEx
 
                     data(i) = row
                 Next
-                gr.bpp = data
+                list.bpp = data
                 If IsNothing(up) Then up = New ServiceImEx.ServiceImExSoapClient
-                Dim sts As ServiceImEx.ImExStatus = up.putBPP(token, gr)
+                Dim sts As ServiceImEx.ImExStatus = up.putBPP(token, list)
                 imex_UpdateExport(sts, "S_BPP", "BPPNo")
                 imex_UpdateExport(sts, "S_BPPDetail", "BPPNo")
                 updateLastExport()
@@ -1339,7 +1339,7 @@ Module modImEx
             pbar.Value = 14
             dt1 = imex_SelectHeader(branchId, New ServiceImEx.T_Shift, "T_Shift", "BranchID", "ExportedFileNo", " AND ClosingDate IS NOT NULL ", "")
             If dt1.Rows.Count > 0 Then
-                Dim gr As New ServiceImEx.ShiftList
+                Dim list As New ServiceImEx.ShiftList
                 Dim data As ServiceImEx.T_Shift()
                 Dim row As ServiceImEx.T_Shift
                 data = New ServiceImEx.T_Shift(dt1.Rows.Count - 1) {}
@@ -1347,9 +1347,9 @@ Module modImEx
                     row = imex_FillData(New ServiceImEx.T_Shift, dt1.Rows(i))
                     data(i) = row
                 Next
-                gr.shift = data
+                list.shift = data
                 If IsNothing(up) Then up = New ServiceImEx.ServiceImExSoapClient
-                Dim sts As ServiceImEx.ImExStatus = up.putShift(token, gr)
+                Dim sts As ServiceImEx.ImExStatus = up.putShift(token, list)
                 imex_UpdateExport(sts, "T_Shift", "BranchID + '|' + CONVERT(VARCHAR(10), YEAR(ShiftDate)) + '-' + SUBSTRING(CONVERT(VARCHAR(10), 100 + MONTH(ShiftDate)), 2, 2) + '-' + SUBSTRING(CONVERT(VARCHAR(10), 100 + DAY(ShiftDate)), 2, 2) + '|' + ShiftID", "BranchID")
                 updateLastExport()
             End If
@@ -1366,7 +1366,7 @@ Module modImEx
             pbar.Value = 15
             dt1 = imex_SelectHeader(branchId, New ServiceImEx.S_POS2, "vPOS", , , , "")
             If dt1.Rows.Count > 0 Then
-                Dim gr As New ServiceImEx.POSList
+                Dim list As New ServiceImEx.POSList
                 Dim data As ServiceImEx.POSData()
                 Dim row As ServiceImEx.POSData
                 data = New ServiceImEx.POSData(dt1.Rows.Count - 1) {}
@@ -1412,9 +1412,9 @@ Module modImEx
 
                     data(i) = row
                 Next
-                gr.pos = data
+                list.pos = data
                 If IsNothing(up) Then up = New ServiceImEx.ServiceImExSoapClient
-                Dim sts As ServiceImEx.ImExStatus = up.putPOS(token, gr)
+                Dim sts As ServiceImEx.ImExStatus = up.putPOS(token, list)
                 imex_UpdateExport(sts, "S_POS", "ExportedPOSNo")
                 imex_UpdateExport(sts, "S_POSDetail", "ExportedPOSNo")
                 imex_UpdateExport(sts, "S_POSPaymentMethod", "ExportedPOSNo")
@@ -1430,15 +1430,15 @@ Module modImEx
             pbar.Value = 16
             dt1 = imex_SelectHeader(branchId, New ServiceImEx.R_StockMovement, "R_StockMovement", , , , "Posted", 1000)
             If dt1.Rows.Count > 0 Then
-                Dim gr As New ServiceImEx.StockMovementList
+                Dim list As New ServiceImEx.StockMovementList
                 Dim data As ServiceImEx.R_StockMovement()
                 data = New ServiceImEx.R_StockMovement(dt1.Rows.Count - 1) {}
                 For i = 0 To dt1.Rows.Count - 1
                     data(i) = imex_FillData(New ServiceImEx.R_StockMovement, dt1.Rows(i))
                 Next
-                gr.stockMovement = data
+                list.stockMovement = data
                 If IsNothing(up) Then up = New ServiceImEx.ServiceImExSoapClient
-                Dim sts As ServiceImEx.ImExStatus = up.putStockMovement(token, gr)
+                Dim sts As ServiceImEx.ImExStatus = up.putStockMovement(token, list)
                 imex_UpdateExport(sts, "R_StockMovement", "StockMovementID")
                 updateLastExport()
             End If
@@ -1486,10 +1486,10 @@ Module modImEx
                         data(i) = imex_FillData(New ServiceImEx.R_StockOnHand, ds1.Rows(i))
                     Next
 
-                    Dim gr As New ServiceImEx.StockOnHandList
-                    gr.stockOnHand = data
+                    Dim list As New ServiceImEx.StockOnHandList
+                    list.stockOnHand = data
                     If IsNothing(up) Then up = New ServiceImEx.ServiceImExSoapClient
-                    Dim sts As ServiceImEx.ImExStatus = up.putStockOnHand(token, gr)
+                    Dim sts As ServiceImEx.ImExStatus = up.putStockOnHand(token, list)
                     imex_UpdateExport(sts, "R_StockOnHand", "StockOnHandID")
                     updateLastExport()
                 End If

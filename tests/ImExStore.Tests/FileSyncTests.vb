@@ -84,7 +84,7 @@ Public Class FileSyncTests
         File.WriteAllLines(Path.Combine(Download, "MASTER.txt"), {"HO_BOM_0000000001.xls_0001"})
         File.WriteAllLines(Path.Combine(Download, "B001.txt"), {"HO_B001_POH_0000000001.7z"})
         Settings.LastUpload = #1/1/2000# : Settings.LastDownload = #1/1/2000# : Settings.LastImport = #1/1/2000#
-        SetPrivateField(form, "m_intCount", 1800) ' the tick on which the timer runs the file jobs
+        SetPrivateField(form, "m_intCount", 1800) ' the tick on which the timer runs the file steps
 
         CallPrivate(form, "Timer1_Tick", form, EventArgs.Empty)
         form.Timer1.Enabled = False

@@ -3,8 +3,9 @@ Imports ImExStore.ServiceImEx
 Imports OfficeOpenXml
 
 ''' <summary>
-''' What joins the jobs into the running program: the Synchronize Now button, Timer1's two cycles,
-''' Timer2's ping with its backup, the shift closings sent to the partner, and the tray.
+''' What joins the synchronization steps into the running program: the Synchronize Now button,
+''' Timer1's two cycles, Timer2's ping with its backup, the shift closings sent to the partner, and
+''' the tray.
 ''' </summary>
 Public Class SyncTests
     Implements IDisposable
